@@ -9,7 +9,7 @@ Partial Public Class MainForm
     Private Sub MainForm_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         'Disconnect and terminate the comm manager component
-        If commAdp.cmdPipe(0) = "\"c Then
+        If commAdp.cmdPipe(0) = AscW("\"c) Then
             ' Runs only when cmdPipe starts with a backslash; otherwise nothing is closed on exit.
             ' The device on dataPipeName is closed first, while the comm manager named by cmdPipe
             ' is still running.
@@ -93,6 +93,9 @@ Partial Public Class MainForm
         ' The grid lines up with the top of gbRWRegisters and starts 30 pixels past its right
         ' edge, e.g. a Right of 520 puts it at 550.
         Call SetupDataGridSingleRow(gbRWRegisters.Top, gbRWRegisters.Right + 30)
+
+        ' The EEPROM screen is built from eeRegisters, filled by InitVariables above.
+        Call EnableTIInternal()
 
     End Sub
 

@@ -129,7 +129,7 @@ Partial Public Class MainForm
     End Sub
 
 
-    Private Sub btnSequence_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSeqence.Click
+    Private Sub btnSequence_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSequence.Click
         'Open a form that contains the sequence help file. this file contains the sequence language definitions and instructions for writing scripts.
         Try
             ' The help file is loaded from the application's startup folder. Any failure, such as
@@ -157,8 +157,9 @@ Partial Public Class MainForm
         Me.SequenceToolStripMenuItem.Checked = True
     End Sub
 
-    Private Sub SystemConnectionsToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub SystemConnectionsToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles SystemConnectionsToolStripMenuItem.Click
         Try
+            frmSysConnection.ShowDialog()
         Catch
         End Try
     End Sub
@@ -200,7 +201,8 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub mTxtADCGain_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles mTxtADCGain.TextChanged
-        If Len(mTxtADCGain.Text) = 3 Then
+        ' Setting the mask raises TextChanged with the prompt text "___", which is not a number.
+        If Len(mTxtADCGain.Text) = 3 AndAlso IsNumeric(mTxtADCGain.Text) Then
             If CType(mTxtADCGain.Text, Integer) < 365 Or CType(mTxtADCGain.Text, Integer) > 396 Then
                 ErrProvider.SetError(mTxtADCGain, "A valid range is 365 to 396 uVolts per LSB. Please correct or set back to defaults.")
             Else

@@ -23,6 +23,7 @@ Partial Class MainForm
         Me.HelpMenu = New System.Windows.Forms.ToolStripMenuItem
         Me.EV2400ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStrip769x0Links = New System.Windows.Forms.ToolStripMenuItem
+        Me.SystemConnectionsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator
         Me.AboutToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
@@ -283,7 +284,7 @@ Partial Class MainForm
         '
         'HelpMenu
         '
-        Me.HelpMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.EV2400ToolStripMenuItem, Me.ToolStrip769x0Links, Me.ToolStripSeparator1, Me.AboutToolStripMenuItem1})
+        Me.HelpMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.EV2400ToolStripMenuItem, Me.ToolStrip769x0Links, Me.SystemConnectionsToolStripMenuItem, Me.ToolStripSeparator1, Me.AboutToolStripMenuItem1})
         Me.HelpMenu.Name = "HelpMenu"
         Me.HelpMenu.ShowShortcutKeys = False
         Me.HelpMenu.Size = New System.Drawing.Size(44, 20)
@@ -300,6 +301,12 @@ Partial Class MainForm
         Me.ToolStrip769x0Links.Name = "ToolStrip769x0Links"
         Me.ToolStrip769x0Links.Size = New System.Drawing.Size(178, 22)
         Me.ToolStrip769x0Links.Text = "BQ769X0 Web Links"
+        '
+        'SystemConnectionsToolStripMenuItem
+        '
+        Me.SystemConnectionsToolStripMenuItem.Name = "SystemConnectionsToolStripMenuItem"
+        Me.SystemConnectionsToolStripMenuItem.Size = New System.Drawing.Size(178, 22)
+        Me.SystemConnectionsToolStripMenuItem.Text = "System Connections"
         '
         'ToolStripSeparator1
         '

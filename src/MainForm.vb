@@ -50,6 +50,7 @@ Partial Public Class MainForm
 	Friend WithEvents SequenceToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
 	Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
 	Friend WithEvents ToolStrip769x0Links As System.Windows.Forms.ToolStripMenuItem
+	Friend WithEvents SystemConnectionsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
 	Friend WithEvents GBVTI As System.Windows.Forms.GroupBox
 	Friend WithEvents lblADCGainUnits As System.Windows.Forms.Label
 	Friend WithEvents lblADCGain As System.Windows.Forms.Label

@@ -6,7 +6,8 @@ Public Class frmAdapterHelp
     End Sub
 
     Private Sub Close_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
-        ' Hide leaves this instance undisposed, so it can be shown again.
-        Me.Hide()
+        ' Closing a form shown with ShowDialog leaves it undisposed, so it can be shown again. Hide
+        ' would end the dialog but leave the main window disabled under Mono.
+        Me.Close()
     End Sub
 End Class

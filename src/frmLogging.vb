@@ -207,9 +207,10 @@ Public Class frmLogging
 
         End Try
 
-        ' Runs on both the success and header-failure paths. Hide keeps this form and its logging
-        ' flags alive, where Close would dispose them.
-        Me.Hide()
+        ' Runs on both the success and header-failure paths. This form is shown with ShowDialog, so
+        ' Close keeps it and its logging flags alive; Hide would leave the main window disabled
+        ' under Mono.
+        Me.Close()
     End Sub
 
     Private Sub logOpenDialog_HelpRequest(sender As System.Object, e As System.EventArgs) Handles logOpenDialog.HelpRequest

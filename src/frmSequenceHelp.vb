@@ -1,7 +1,8 @@
 Public Class frmSequenceHelp
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        ' Hiding keeps this instance and its help text for showing again.
-        Me.Hide()
+        ' Closing a form shown with ShowDialog keeps this instance and its help text for showing
+        ' again; Hide would leave the main window disabled under Mono.
+        Me.Close()
     End Sub
 End Class

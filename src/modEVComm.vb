@@ -85,6 +85,9 @@ Module modEVComm
     <DllImport("bq80xrw.dll", CharSet:=CharSet.Ansi, CallingConvention:=CallingConvention.Cdecl)> Public Function ReadSMBusWord(ByVal Command As Short, ByRef WordRead As Short, ByVal tgtAddress As Short) As Integer
     End Function
 
+    'Windows Sleep from kernel32: waits the given number of milliseconds.
+    Public Declare Sub Sleep Lib "kernel32" (ByVal dwMilliseconds As Integer)
+
     ''' <summary>
     ''' Four probe transactions run in a fixed order; each failure only shows a message and the next
     ''' one still runs. Only the MAC call uses SMBTGTADDRESS; the rest use gTargetAddress.
