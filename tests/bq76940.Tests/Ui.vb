@@ -1,6 +1,7 @@
 Imports System.Collections.Concurrent
 Imports System.Reflection
 Imports System.Runtime.ExceptionServices
+Imports System.Runtime.InteropServices
 Imports System.Threading
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
@@ -147,11 +148,11 @@ Friend Module Ui
         Find(Of Button)(dialog, buttonText).PerformClick()
     End Sub
 
-    ''' <summary>Answers a file dialog with a path.</summary>
+    ''' <summary>Answers a file dialog with a path, typed into its file name box.</summary>
     Friend Sub ChooseFile(ByVal dialog As Form, ByVal path As String, ByVal buttonText As String)
-        Dim names = New List(Of ComboBox)
-        CollectComboBoxes(dialog, names)
-        names(0).Text = path
+        Dim boxes As New List(Of ComboBox)
+        CollectComboBoxes(dialog, boxes)
+        boxes.First(Function(b) b.DropDownStyle <> ComboBoxStyle.DropDownList).Text = path
         Press(dialog, buttonText)
     End Sub
 
@@ -172,6 +173,34 @@ Friend Module Ui
     Friend Sub SetDevice(ByVal address As Short, ByVal value As Byte)
         Assert.Equal(0, modEVComm.WriteI2CByte(GlobalConstants.commAdp.dataPipeName, address, value, GlobalConstants.gTargetAddress))
     End Sub
+
+    <DllImport("libc")> Private Function dup(ByVal fd As Integer) As Integer
+    End Function
+    <DllImport("libc")> Private Function dup2(ByVal oldfd As Integer, ByVal newfd As Integer) As Integer
+    End Function
+    <DllImport("libc")> Private Function open(ByVal path As String, ByVal flags As Integer, ByVal mode As Integer) As Integer
+    End Function
+    <DllImport("libc")> Private Function close(ByVal fd As Integer) As Integer
+    End Function
+
+    ''' <summary>What reached the device while the action ran: the adapter's trace (EV2400_TRACE),
+    ''' which it prints to standard error, taken into a file.</summary>
+    Friend Function Traced(ByVal action As Action) As String
+        Dim file = TempFile("trace.txt")
+        Dim fd = open(file, &H241, &O644) ' write only, create, truncate
+        Dim saved = dup(2)
+        dup2(fd, 2)
+        close(fd)
+        Environment.SetEnvironmentVariable("EV2400_TRACE", "1")
+        Try
+            action()
+        Finally
+            Environment.SetEnvironmentVariable("EV2400_TRACE", Nothing)
+            dup2(saved, 2)
+            close(saved)
+        End Try
+        Return IO.File.ReadAllText(file)
+    End Function
 
     Friend Function TempFile(ByVal name As String) As String
         Return Path.Combine(Path.GetTempPath(), "bq76940-" & Guid.NewGuid().ToString("N") & "-" & name)
