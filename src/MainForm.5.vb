@@ -556,6 +556,7 @@ Partial Public Class MainForm
     Private Sub EnableTIInternal()
         InitEEPromDisplay()
         btnEEProm.Visible = True
+        btnEEtoanalog.Visible = True
     End Sub
 #End Region
 #Region "CommLog"

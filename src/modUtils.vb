@@ -263,6 +263,16 @@ Module modUtils
         End If
     End Function
 
+    'Opens a web address in the system's browser. Mono does not hand an address to the desktop's
+    'opener itself, so there xdg-open is started with it.
+    Friend Sub OpenWebLink(ByVal address As String)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            System.Diagnostics.Process.Start("xdg-open", address)
+        Else
+            System.Diagnostics.Process.Start(address)
+        End If
+    End Sub
+
     Friend Function GetUserAppDir() As String
         GetUserAppDir = System.Environment.GetFolderPath(CStr(System.Environment.SpecialFolder.MyDocuments))
     End Function

@@ -55,6 +55,7 @@ Friend Module Ui
         End Using
         Dim problems = failures
         failures = New List(Of String)
+        If failure IsNot Nothing AndAlso problems.Count > 0 Then Throw New Exception(String.Join("; ", problems), failure.SourceException)
         If failure IsNot Nothing Then failure.Throw()
         Assert.Empty(problems)
     End Sub
