@@ -34,7 +34,7 @@ Partial Class frmbq769x0Links
         'lblLinks
         '
         Me.lblLinks.AutoSize = True
-        Me.lblLinks.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblLinks.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lblLinks.Location = New System.Drawing.Point(25, 15)
         Me.lblLinks.Name = "lblLinks"
         Me.lblLinks.Text = "bq76920, bq76930 and bq76940 information at devices.example"
