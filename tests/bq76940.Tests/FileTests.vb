@@ -32,17 +32,14 @@ Public Class FileTests
                    Ui.Pump(1200)
                    f.chkboxScan.Checked = False
                    Assert.Equal("50", rwRegisters(8).textBoxObject.Text)
-                   Dim message = ""
+                   Dim messages As New List(Of String)
                    Ui.Answer(Sub(d)
                                  CType(d, frmTimeInterval).txtTimeInterval.Text = "100"
                                  Ui.Press(d, "OK")
                              End Sub,
-                             Sub(d)
-                                 message = Ui.MessageText(d)
-                                 Ui.Press(d, "OK")
-                             End Sub)
+                             Ui.NoteAndClose(messages))
                    f.btnScanInterval.PerformClick()
-                   Assert.Contains("minimum scan rate of 250", message)
+                   Assert.Contains("minimum scan rate of 250", messages(0))
                    Assert.Equal(250, f.Scan_Timer.Interval)
                    Assert.Equal("Interval 250 msec", f.lblScanInterval.Text)
                    f.Scan_Timer.Interval = 500

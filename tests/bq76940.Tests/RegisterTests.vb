@@ -141,14 +141,11 @@ Public Class RegisterTests
                    f.txtADCOffset.Text = "-10"
                    Ui.Raise(f.txtADCOffset, "KeyDown", New KeyEventArgs(Keys.Enter))
                    Assert.Equal(-0.01, gvoltageOffset, 9)
-                   Dim message = ""
-                   Ui.Answer(Sub(d)
-                                 message = Ui.MessageText(d)
-                                 Ui.Press(d, "OK")
-                             End Sub)
+                   Dim messages As New List(Of String)
+                   Ui.Answer(Ui.NoteAndClose(messages))
                    f.txtADCOffset.Text = "200"
                    Ui.Raise(f.txtADCOffset, "KeyDown", New KeyEventArgs(Keys.Enter))
-                   Assert.Contains("out of range", message)
+                   Assert.Contains("out of range", messages(0))
                    Assert.Equal(-0.01, gvoltageOffset, 9)
                    f.mTxtADCGain.Text = "380"
                    f.txtADCOffset.Text = "42"
@@ -164,14 +161,7 @@ Public Class RegisterTests
                    f.textBoxTgtAddress.Text = "09"
                    Assert.Equal(CShort(&H12), gTargetAddress)
                    Dim messages As New List(Of String)
-                   Ui.Answer(Sub(d)
-                                 messages.Add(Ui.MessageText(d))
-                                 Ui.Press(d, "OK")
-                             End Sub,
-                             Sub(d)
-                                 messages.Add(Ui.MessageText(d))
-                                 Ui.Press(d, "OK")
-                             End Sub)
+                   Ui.Answer(Ui.NoteAndClose(messages), Ui.NoteAndClose(messages))
                    f.btnRByte.PerformClick()
                    f.textBoxTgtAddress.Text = "80"
                    Assert.Contains("No acknowledge from device.", messages(0))

@@ -111,11 +111,7 @@ Public Class RuleTests
                    Ui.Main()
                    Dim before = rwRegisters(6).regValue
                    Dim messages As New List(Of String)
-                   Dim note As Action(Of Form) = Sub(d)
-                                                     messages.Add(Ui.MessageText(d))
-                                                     Ui.Press(d, "OK")
-                                                 End Sub
-                   Ui.Answer(note, note, note)
+                   Ui.Answer(Ui.NoteAndClose(messages), Ui.NoteAndClose(messages), Ui.NoteAndClose(messages))
                    Dim file = Ui.TempFile("bad.afecfg")
                    IO.File.WriteAllText(file, "[RWREGISTERS]" & vbLf & "Protection 1 = 1FF" & vbLf)
                    LoadRWRegisterConfigFile(file)
@@ -159,15 +155,12 @@ Public Class RuleTests
                    For Each name In extra
                        IO.File.WriteAllText(name, "name = Extra")
                    Next
-                   Dim message = ""
-                   Ui.Answer(Sub(d)
-                                 message = Ui.MessageText(d)
-                                 Ui.Press(d, "OK")
-                             End Sub)
+                   Dim messages As New List(Of String)
+                   Ui.Answer(Ui.NoteAndClose(messages))
                    Try
                        Dim panels = f.tabSequence.Controls.Count
                        f.SetupSequenceDisplay()
-                       Assert.Contains("Maximum number of sequence files allowed is 8.", message)
+                       Assert.Contains("Maximum number of sequence files allowed is 8.", messages(0))
                        Assert.Equal(panels, f.tabSequence.Controls.Count)
                    Finally
                        For Each name In extra

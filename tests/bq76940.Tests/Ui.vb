@@ -89,6 +89,14 @@ Friend Module Ui
                                              End Sub))
     End Sub
 
+    ''' <summary>An answer that notes a message box's caption and text, then presses OK.</summary>
+    Friend Function NoteAndClose(ByVal messages As List(Of String)) As Action(Of Form)
+        Return Sub(d)
+                   messages.Add(MessageText(d))
+                   Press(d, "OK")
+               End Sub
+    End Function
+
     ''' <summary>The caption and text of a dialog, message boxes included.</summary>
     Friend Function MessageText(ByVal dialog As Form) As String
         Dim text = dialog.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
