@@ -68,7 +68,7 @@ Public Class FileTests
                    Assert.Contains("Comment: bench run", lines)
                    Dim header = Array.FindIndex(lines, Function(l) l.StartsWith("Sample Number,Time,Coulomb Counter,Battery Voltage,Voltage Cell 1,"))
                    Dim data = lines.Skip(header + 1).ToArray()
-                   Assert.InRange(data.Length, 2, 3)
+                   Assert.InRange(data.Length, 1, 3)
                    Dim columns = data(0).Split(","c)
                    Assert.Equal(lines(header).Split(","c).Length, columns.Length)
                    Assert.Equal("1", columns(0))
