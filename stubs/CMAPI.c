@@ -6,18 +6,24 @@
  * The device is a 256-byte register map: writes store bytes and reads return them, from the
  * given register address on. SYS_STAT (0x00) clears the bits written as 1, the measurement
  * registers 0x0C-0x33 ignore writes, and while bit 7 of 0x50 is set the bus runs in CRC mode.
+ * A write that sets CC_ONESHOT (0x05 bit 5) starts one coulomb reading: 250 ms later the bit
+ * clears and CC_READY (SYS_STAT bit 7) is set. The EEPROM is an 11-byte image, filled from
+ * 0x50-0x5A at power-on; while 0x40 holds 0xA5, a write to 0x17 + 2*i stores byte i of it, and a
+ * write of 0x44 that sets bit 0 where it was 0 copies the image to 0x50-0x5A.
  * With EV2400_TRACE set, every transaction is printed to standard error.
  */
 #include <stdio.h>
 #include <stdlib.h>
 #include <string.h>
+#include <time.h>
 
 #define DEVICE_ADDRESS 0x10 /* 0x08 in the 8-bit form the program passes */
 #define NO_ACKNOWLEDGE 772
 #define LOST_ADAPTER 1
 
-static unsigned char reg[256];
-static int powered, adapterOpen;
+static unsigned char reg[256], eeprom[11];
+static int powered, adapterOpen, oneShotRunning;
+static struct timespec oneShotStart;
 
 static void powerOn(void)
 {
@@ -52,7 +58,22 @@ static void powerOn(void)
     reg[0x50] = 0x04;
     reg[0x51] = 0x2A;
     reg[0x59] = 0xE0;
+    memcpy(eeprom, &reg[0x50], sizeof eeprom);
     powered = 1;
+}
+
+/* Ends a one-shot coulomb reading once 250 ms have passed since it started. */
+static void finishOneShot(void)
+{
+    struct timespec now;
+    if (!oneShotRunning)
+        return;
+    clock_gettime(CLOCK_MONOTONIC, &now);
+    if ((now.tv_sec - oneShotStart.tv_sec) * 1000 + (now.tv_nsec - oneShotStart.tv_nsec) / 1000000 >= 250) {
+        reg[0x05] &= (unsigned char)~0x20;
+        reg[0x00] |= 0x80;
+        oneShotRunning = 0;
+    }
 }
 
 static unsigned char crc8(unsigned char crc, unsigned char data)
@@ -107,6 +128,7 @@ int SDKI2CReadBlock(const unsigned char *dataPipeName, short address, unsigned c
         return NO_ACKNOWLEDGE;
     if (numberofByteRead > bufferSize)
         numberofByteRead = bufferSize;
+    finishOneShot();
     for (i = 0; i < numberofByteRead; i++) {
         if (!crcMode) {
             dataRead[i] = reg[(address + i) & 0xFF];
@@ -148,12 +170,22 @@ int SDKI2CWriteBlock(const unsigned char *dataPipeName, short address, const uns
         for (i = 0; i < bytestoWrite && count < 256; i++)
             data[count++] = datatoWrite[i];
     }
+    finishOneShot();
     for (i = 0; i < count; i++) {
         int a = (address + i) & 0xFF;
         if (a == 0x00)
             reg[a] &= (unsigned char)~data[i];
-        else if (a < 0x0C || a > 0x33)
+        else if (a >= 0x17 && a <= 0x2B && (a & 1) && reg[0x40] == 0xA5)
+            eeprom[(a - 0x17) / 2] = data[i];
+        else if (a < 0x0C || a > 0x33) {
+            if (a == 0x05 && (data[i] & 0x20)) {
+                oneShotRunning = 1;
+                clock_gettime(CLOCK_MONOTONIC, &oneShotStart);
+            }
+            if (a == 0x44 && (data[i] & 1) && !(reg[a] & 1))
+                memcpy(&reg[0x50], eeprom, sizeof eeprom);
             reg[a] = data[i];
+        }
     }
     return 0;
 }

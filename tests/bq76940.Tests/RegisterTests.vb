@@ -47,6 +47,19 @@ Public Class RegisterTests
                    Dim f = Ui.Main()
                    f.rbccOneShot.Checked = True
                    Assert.Equal(&H20, Ui.Device(5) And &H60)
+                   Assert.Equal(Color.White, rwRegisters(5).textBoxObject.BackColor)
+                   ' The one-shot reading ends by itself: CC_ONESHOT clears and CC_READY is set.
+                   Ui.SetDevice(0, &H80)
+                   Ui.Pump(400)
+                   f.btnUpdDisplay.PerformClick()
+                   Assert.True(f.rbccOff.Checked)
+                   Assert.Equal(0, Ui.Device(5) And &H60)
+                   Assert.Equal(BITHIGHCOLOR, rwRegisters(0).lblControls(7).BackColor)
+                   f.rbccOneShot.Checked = True
+                   Ui.Pump(400)
+                   f.rbCCON.Checked = True
+                   f.btnUpdDisplay.PerformClick()
+                   Assert.True(f.rbCCON.Checked)
                    f.rbccOff.Checked = True
                    Assert.Equal(0, Ui.Device(5) And &H40)
                    f.rbADCOff.Checked = True

@@ -118,6 +118,11 @@ Public Class ScreenTests
                    Assert.Equal("BQ769X0 Web Links", shown(1))
                    Assert.Equal("bq769x0 AFEs use I2C communication", shown(2))
                    Assert.StartsWith("About ", shown(3))
+                   ' About and the status bar show the program's own assembly information when it
+                   ' is the program that runs (here the test runner is).
+                   Dim info As New ApplicationServices.AssemblyInfo(GetType(MainForm).Assembly)
+                   Assert.Equal("CalteZa|Copyright © CalteZa|CalteZa bq76940 Evaluation Software", String.Join("|", info.CompanyName, info.Copyright, info.Description))
+                   Assert.Equal("1.0.0", Diagnostics.FileVersionInfo.GetVersionInfo(GetType(MainForm).Assembly.Location).ProductVersion)
                    Assert.True(f.Enabled)
                End Sub)
     End Sub
