@@ -198,6 +198,7 @@ Partial Public Class MainForm
         ' Both indices are stored before the modal dialog opens. They keep their values until the
         ' next bit click.
         rForm.ShowDialog()
+        rForm.Dispose()
     End Sub
     Public Sub eebitClickHandler(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim bitLabel As New Label

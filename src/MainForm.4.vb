@@ -50,12 +50,15 @@ Partial Public Class MainForm
                 StatusI2c = WriteI2CByte(commAdp.dataPipeName, rwRegisters(CType(registerValue.Tag, Integer)).regAddress, newRegValue, gTargetAddress)
 
                 ' The cached value changes only when the write reports status 0, so a failed write
-                ' leaves the previous cached value in place.
+                ' leaves the previous cached value in place and marks the box red.
                 If StatusI2c = 0 Then
                     ' Write was succesfull, now update reg value in array.
 
                     rwRegisters(CType(registerValue.Tag, Integer)).regValue = newRegValue
 
+                Else
+                    UpdateCommMessage(StatusI2c)
+                    registerValue.BackColor = Color.Red
                 End If
                 ' Without verify enabled the device is not read back and the text box keeps what
                 ' was typed.
@@ -69,8 +72,9 @@ Partial Public Class MainForm
                         registerValue.BackColor = Color.Red
                         registerValue.Text = ""
                         rwRegisters(CType(registerValue.Tag, Integer)).regValue = Nothing
+                        GoTo ExitPoint
                     End If
-                    registerValue.Text = newRegValue.ToString
+                    registerValue.Text = newRegValue.ToString("X2")
                     ' A read-back that differs from the typed value marks the box red, e.g. typing
                     ' "3F" but reading back 0x1F.
                     If newRegValue <> holdRegVal Then
@@ -672,7 +676,7 @@ ExitPoint:
             End While
 
 
-            If retryCounter > maxRetries Then
+            If tempVal <> &H7E Then
                 MessageBox.Show("Unable to enter test mode. Maximum number of tries exceeded for first byte.", "Test Mode")
                 EnableDisableEEPromUIControls(True)
                 GoTo ExitPoint

@@ -290,7 +290,7 @@ Partial Public Class MainForm
             RtnError = ReadI2CByte(commAdp.dataPipeName, &H40S, CB, gTargetAddress)
             Sleep(100)
         Loop
-        If cnt > maxTries Then
+        If CB <> &H7E Then
             MessageBox.Show(Me, "Unable to enter test mode. Maximum number of tries exceeded for first byte.")
         End If
         cnt = 0
@@ -523,6 +523,7 @@ Partial Public Class MainForm
             MessageBox.Show("Numerical error encountered building line for logfile. Error message is " _
                   & ex.Message.ToString & " Logging is disabled.")
             frmLogging.loggingActive = False
+            Exit Sub
         End Try
         Try
             'Load file and write line
@@ -586,6 +587,7 @@ Partial Public Class MainForm
             MessageBox.Show("Communication error reading lock register. Please retry.", _
                             "Error reading lock register", _
                             MessageBoxButtons.OK, MessageBoxIcon.Error)
+            ResumeScan()
             Exit Sub
         End If
         ' Only 0xA5 read back from register 0x40 counts as locked. Any other value stops the
@@ -594,6 +596,7 @@ Partial Public Class MainForm
             MessageBox.Show("Attempt to unlock device failed.", _
                            "Unlock Device Failed", _
                            MessageBoxButtons.OK, MessageBoxIcon.Error)
+            ResumeScan()
             Exit Sub
         End If
         'Issue command to transfer EEProm to registers

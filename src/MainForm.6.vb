@@ -133,10 +133,11 @@ Partial Public Class MainForm
         'Open a form that contains the sequence help file. this file contains the sequence language definitions and instructions for writing scripts.
         Try
             ' The help file is loaded from the application's startup folder. Any failure, such as
-            ' a missing file, is swallowed by the empty Catch, and no dialog is shown.
+            ' a missing file, is reported in a message box instead of the help dialog.
             frmSequenceHelp.RichSeqHelp.LoadFile(Application.StartupPath & "\" & "bq76940 Sequence File.rtf")
             frmSequenceHelp.ShowDialog()
-        Catch
+        Catch ex As Exception
+            MsgBox("Error opening the sequence help file. Error message is " & ex.Message)
         End Try
     End Sub
 #End Region

@@ -202,6 +202,7 @@ Public Class frmLogging
 
         Catch ex As Exception
             MsgBox("Error creating log file header. Error message is " & ex.Message)
+            logFile.Close()
             ' Re-enables the main window controls after a header failure.
             MainForm.EnableDisableUIControls(True)
 

@@ -3,9 +3,9 @@ Public Class frmTimeInterval
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
         Dim tmrIntervalvalue As Integer
-        If IsNumeric(txtTimeInterval.Text) Then
-            ' IsNumeric also passes decimals and negatives; CInt rounds, so "300.6" gives 301, and
-            ' negatives fall to the 250 floor below.
+        If IsNumeric(txtTimeInterval.Text) AndAlso Math.Abs(CDbl(txtTimeInterval.Text)) < Integer.MaxValue Then
+            ' IsNumeric also passes decimals, negatives and exponents; CInt rounds, so "300.6" gives
+            ' 301, negatives fall to the 250 floor below, and "1E+100" is refused as out of range.
             tmrIntervalvalue = CInt(txtTimeInterval.Text)
         Else
             MessageBox.Show("Value entered cannot be converted to a number. Please re-enter a non-negative integer value of 250 or greater.", "Enter a positive integer", MessageBoxButtons.OK, MessageBoxIcon.Error)

@@ -67,6 +67,19 @@ Public Class EEPromTests
                    f.btnLoadEEPromFromFile.PerformClick()
                    Assert.Equal("3C", eeRegisters(1).textBoxObject.Text)
                    Assert.Equal(&H3C, eeRegisters(1).regValue)
+                   ' A failed EEPROM-to-analog step still lets scanning go on.
+                   Dim messages As New List(Of String)
+                   Ui.Answer(Ui.NoteAndClose(messages))
+                   f.chkboxScan.Checked = True
+                   gTargetAddress = &H20
+                   Try
+                       f.btnEEtoanalog.PerformClick()
+                   Finally
+                       gTargetAddress = &H10
+                   End Try
+                   Assert.Contains("Communication error reading lock register", messages(0))
+                   Assert.True(f.Scan_Timer.Enabled)
+                   f.chkboxScan.Checked = False
                    f.btnMainWindow.PerformClick()
                End Sub)
     End Sub

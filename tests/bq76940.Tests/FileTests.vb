@@ -33,13 +33,20 @@ Public Class FileTests
                    f.chkboxScan.Checked = False
                    Assert.Equal("50", rwRegisters(8).textBoxObject.Text)
                    Dim messages As New List(Of String)
+                   Dim before = 0
                    Ui.Answer(Sub(d)
+                                 ' A number too large for the interval is refused and the dialog stays.
+                                 CType(d, frmTimeInterval).txtTimeInterval.Text = "1E+100"
+                                 Ui.Press(d, "OK")
+                                 before = f.Scan_Timer.Interval
                                  CType(d, frmTimeInterval).txtTimeInterval.Text = "100"
                                  Ui.Press(d, "OK")
                              End Sub,
-                             Ui.NoteAndClose(messages))
+                             Ui.NoteAndClose(messages), Ui.NoteAndClose(messages))
                    f.btnScanInterval.PerformClick()
-                   Assert.Contains("minimum scan rate of 250", messages(0))
+                   Assert.Contains("cannot be converted to a number", messages(0))
+                   Assert.Equal(500, before)
+                   Assert.Contains("minimum scan rate of 250", messages(1))
                    Assert.Equal(250, f.Scan_Timer.Interval)
                    Assert.Equal("Interval 250 msec", f.lblScanInterval.Text)
                    f.Scan_Timer.Interval = 500

@@ -5,7 +5,7 @@ Public Class RegisterTests
     <Fact>
     Public Sub TypingTwoHexDigitsWritesTheRegisterAndMarksAMismatchRed()
         Ui.Run(Sub()
-                   Ui.Main()
+                   Dim f = Ui.Main()
                    Dim box = rwRegisters(6).textBoxObject
                    Ui.Type(box, "1B")
                    Assert.Equal(&H1B, Ui.Device(6))
@@ -17,6 +17,18 @@ Public Class RegisterTests
                    Ui.Type(rwRegisters(0).textBoxObject, "40")
                    Assert.Equal(Color.Red, rwRegisters(0).textBoxObject.BackColor)
                    Ui.Type(box, "00")
+                   ' A write the device does not acknowledge marks the box red without verify too.
+                   f.VerifyWritesToolStripMenuItem.Checked = False
+                   gTargetAddress = &H20
+                   Try
+                       Ui.Type(box, "1C")
+                   Finally
+                       gTargetAddress = &H10
+                       f.VerifyWritesToolStripMenuItem.Checked = True
+                   End Try
+                   Assert.Equal(Color.Red, box.BackColor)
+                   Assert.Equal("No acknowledge from device.", f.lblCommStatus.Text)
+                   Assert.Equal(0, Ui.Device(6))
                End Sub)
     End Sub
 
