@@ -151,7 +151,7 @@ Module modEVComm
 
             retcode = OpenDeviceA(deviceNames)  'Open the first free EV2x board in the list
             ' True only when OpenDeviceA returns nonzero here.
-            If OpenDeviceA(deviceNames) <> 0 Then
+            If retcode <> 0 Then
                 Return True
             End If
         End If
@@ -185,9 +185,9 @@ Module modEVComm
             MsgBox("Conversion from string to byte array returned error : " & ex.Message.ToString)
             Return 1
         End Try
-        ' After the loop i equals the string length, so the zero goes at index Length+1 and
-        ' outside the Try; outArray needs Length+2 entries or this line throws to the caller.
-        outArray(i + 1) = 0
+        ' After the loop i equals the string length, so the zero goes right after the string and
+        ' outside the Try; outArray needs Length+1 entries or this line throws to the caller.
+        outArray(i) = 0
         Return 0
     End Function
 
@@ -410,7 +410,7 @@ Module modEVComm
             End If
         Catch ex As Exception
             MsgBox("Error during read of all registers. Error was : " & ex.Message)
-            Return returnCode
+            Return 1
         End Try
 
         Return 0
@@ -639,8 +639,8 @@ Module modEVComm
 
         Try
             ' 11 bytes from eeRegisters(0).regAddress map by position to eeRegisters(0) to (10),
-            ' so those entries must be at consecutive addresses. A failed read still returns 0;
-            ' only an exception returns 1.
+            ' so those entries must be at consecutive addresses. A failed read returns its error
+            ' code and an exception returns 1.
             exitCode = ReadI2CBlock(GlobalConstants.commAdp.dataPipeName, GlobalConstants.eeRegisters(0).regAddress, regValues, 11, gTargetAddress)
             UpdateCommMessage(exitCode)
             If exitCode <> 0 Then
@@ -650,6 +650,7 @@ Module modEVComm
                     GlobalConstants.eeRegisters(regIndex).textBoxObject.Text = ""
                     UpdateEEPromDisplayBits(regIndex)
                 Next
+                Return returnCode
             Else
                 For regIndex = 0 To 10
                     GlobalConstants.eeRegisters(regIndex).regValue = regValues(regIndex)
@@ -1082,7 +1083,7 @@ Module modEVComm
         'Check the CRC of all the following bytes which will include the address of each data byte. 
         'ie For a block read, the target address will be overwritten by each data value + address 
         If dataLength > 2 Then
-            For i As Integer = 2 To dataLength Step 2
+            For i As Integer = 2 To dataLength - 2 Step 2
                 crcMsg(0) = data(i)
                 crcByte = ComputeCRC(crcMsg, 1)
                 If data(i + 1) <> crcByte Then

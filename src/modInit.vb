@@ -540,7 +540,7 @@ Module modInit
         '*****************************************************************************
         With roRegisters(14)
             .regName = "Voltage Cell 15"
-            .regAddress = 41
+            .regAddress = 40
             .dispUnits = "Volts"
             .displayActive = True
             .regDataType = "V"c

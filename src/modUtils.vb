@@ -257,7 +257,7 @@ Module modUtils
         If (nUInt And &H8000) > 0 Then
             'The 15th bit is set. This is negative 
             UIntToInt = nUInt And &H7FFF
-            UIntToInt = UIntToInt Or &H8000
+            UIntToInt = UIntToInt Or &HFFFF8000
         Else
             UIntToInt = nUInt
         End If
@@ -396,9 +396,9 @@ Module modUtils
         Try
             For lpcnt = 0 To UBound(eeRegisters)
                 result = GetPrivateProfileString("EEPromREGISTERS", eeRegisters(lpcnt).regName, "", sValue, (Count - 2), fileName)
-                ' sValue is never Nothing, so a missing key arrives empty, fails HexValidate and
-                ' stops the load.
-                If sValue IsNot Nothing Then
+                ' A missing key returns the empty default and is skipped, so that register keeps
+                ' its value.
+                If sValue.ToString <> "" Then
                     If HexValidate(sValue.ToString) Then
                         nValue = CUInt("&H" & sValue.ToString)
                         If nValue > &HFF Then

@@ -38,6 +38,8 @@ Public Class RuleTests
         Assert.Equal(32767, Convert16bittoDecimal(&H7FFF))
         Assert.Equal(-16384, Convert15bittoDecimal(&H4000))
         Assert.Equal(16383, Convert15bittoDecimal(&HBFFF))
+        Assert.Equal(-1, UIntToInt(65535))
+        Assert.Equal(32767, UIntToInt(&H7FFF))
     End Sub
 
     <Fact>
@@ -118,9 +120,13 @@ Public Class RuleTests
                    IO.File.WriteAllText(file, "[RWREGISTERS]" & vbLf & "Protection 1 = ZZ" & vbLf)
                    LoadRWRegisterConfigFile(file)
                    Assert.Equal(before, rwRegisters(6).regValue)
-                   IO.File.WriteAllText(file, "[EEPromREGISTERS]" & vbLf & "System Config = 05" & vbLf)
+                   ' A register left out of the file keeps its value, and the later ones still load.
+                   IO.File.WriteAllText(file, "[EEPromREGISTERS]" & vbLf & "System Config = 05" & vbLf & "HFO Trim = 3C" & vbLf)
                    LoadEEPromRegisterConfigFile(file)
                    Assert.Equal(&H5, eeRegisters(0).regValue)
+                   Assert.Equal(&H3C, eeRegisters(10).regValue)
+                   IO.File.WriteAllText(file, "[EEPromREGISTERS]" & vbLf & "ADCOffset = 2G" & vbLf)
+                   LoadEEPromRegisterConfigFile(file)
                    Assert.Contains("greater than 255", messages(0))
                    Assert.Contains("is not a hex value", messages(1))
                    Assert.Contains("named ADCOffset is not a hex value or this register name was not found", messages(2))
