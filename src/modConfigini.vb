@@ -87,7 +87,7 @@ Module modConfigini
     End Sub
     'This routine will make sure the correct directory structure is setup in the
     'Usr\My Documents\CalteZa directory.
-    Friend Function CheckUserDir(ByVal errorMessage As String) As Integer
+    Friend Function CheckUserDir(ByRef errorMessage As String) As Integer
         Dim sAppDirLocation As String = GetUserAppDir()
         Dim appDir As String = sAppDirLocation & "\" & "CalteZa" & "\" & "bq76940"
 
@@ -199,12 +199,11 @@ Module modConfigini
     End Sub
 
     'Get list of sequence files
-    Sub GetAllSequenceFiles()
+    Sub GetAllSequenceFiles(ByRef sequenceFiles() As seqFile)
         Dim seqfileArray() As String
         Dim fName As String
 
         Dim i As Integer = 0
-        Dim sequenceFiles() As seqFile
 
         Try
             Dim userDir As String = GetUserAppDir()
@@ -240,31 +239,33 @@ Module modConfigini
         Dim currentLine As String
 
         Try
-            Dim MyStream As StreamReader = New StreamReader(filename)
-            ' ReadLine runs before EndOfStream is tested. An empty file gives Nothing, the regex
-            ' throws on it, and the Catch below absorbs the exception.
-            Do
-                currentLine = MyStream.ReadLine
-                If Not regExpSeqCommentMatch.IsMatch(currentLine) Then
-                    MessageBox.Show(currentLine)
-                    CheckSequenceLine(currentLine, Nothing)
-                End If
-            Loop While Not MyStream.EndOfStream
+            Using MyStream As StreamReader = New StreamReader(filename)
+                ' ReadLine runs before EndOfStream is tested. An empty file gives Nothing, the regex
+                ' throws on it, and the Catch below reports the exception.
+                Do
+                    currentLine = MyStream.ReadLine
+                    If Not regExpSeqCommentMatch.IsMatch(currentLine) Then
+                        CheckSequenceLine(currentLine, stseqFile)
+                    End If
+                Loop While Not MyStream.EndOfStream
+            End Using
 
         Catch ex As Exception
-
+            MessageBox.Show("Error checking sequence file " & filename & ". Error message returned is : " _
+                            & ex.Message & ".", "Error checking sequence file.",
+                            MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
     'This function parses each line of the sequence file.  Currently .bqseq
     'files have 3 types of descriptors : name, deviceaddress and description.
-    Sub CheckSequenceLine(ByVal seqLine As String, ByVal seqFilestructure As seqFile)
+    Sub CheckSequenceLine(ByVal seqLine As String, ByRef seqFilestructure As seqFile)
         Dim nameList As String
         'Regular expression that matches the line read in.
-        Dim regExpName As New Regex("\=", RegexOptions.IgnoreCase)
+        Dim regExpName As New Regex("^\s*name\s*\=", RegexOptions.IgnoreCase)
 
-        ' Only lines containing "=" carry a value. The value is the trimmed text between the first
-        ' and second "=", so "name = UV trip" gives "UV trip".
+        ' Only the name line gives the sequence name. The value is the trimmed text between the
+        ' first and second "=", so "name = UV trip" gives "UV trip".
         If regExpName.IsMatch(seqLine) Then
             Dim tArray() As String = Split(seqLine, "=")
             nameList = Trim(tArray(1))

@@ -240,8 +240,8 @@ Public Class sequenceUI
         Dim seqTokens(10) As String                                         ' Tokens from current line read.
         Dim seqFile As StreamReader                                         ' File used to read from sequence file.
         Try
-            ' On an empty or unreadable file the exception is swallowed and seqName and
-            ' seqDescription keep the values passed in.
+            ' On an empty or unreadable file the exception is swallowed, the file is closed, and
+            ' seqName and seqDescription keep the values passed in.
             seqFile = New StreamReader(Filename)
             Do
                 lineFromFile = seqFile.ReadLine()
@@ -255,8 +255,8 @@ Public Class sequenceUI
                         ' seqTokens(1) is the text after the first '='; a second '=' cuts the
                         ' value off there.
                         seqTokens = Split(lineFromFile, "=")
-                        Trim(seqTokens(0))
-                        Trim(seqTokens(1))
+                        seqTokens(0) = Trim(seqTokens(0))
+                        seqTokens(1) = Trim(seqTokens(1))
                         ' We know this line.
                         If (nameRegex.IsMatch(lineFromFile)) Then
                             seqName = seqTokens(1)
@@ -268,6 +268,7 @@ Public Class sequenceUI
             Loop Until seqFile.EndOfStream
             seqFile.Close()
         Catch ex As Exception
+            If seqFile IsNot Nothing Then seqFile.Close()
         End Try
     End Sub
 
@@ -433,8 +434,9 @@ Public Class sequenceUI
             Loop Until sequenceFile.EndOfStream
             sequenceFile.Close()
         Catch ex As Exception
-            ' An exception leaves errorFlag as it was, so the return reflects only errors logged
-            ' before it.
+            ' An exception counts as an error, so a check pass that meets one stops the run pass.
+            errorFlag = 1
+            If sequenceFile IsNot Nothing Then sequenceFile.Close()
             MessageBox.Show("Unhandled exception parsing sequence file. Please check the format of this current file.", "Error parsing sequence file.", MessageBoxButtons.OK, MessageBoxIcon.Stop)
         End Try
         Return errorFlag
@@ -467,7 +469,11 @@ Public Class sequenceUI
         End If
 
         ' A missing argument after a trailing space gives an empty token, which ConvertToken
-        ' rejects. Extra tokens beyond numArgs are ignored.
+        ' rejects, and a missing last argument is rejected here. Extra tokens beyond numArgs are
+        ' ignored.
+        If UBound(uSeqTokens) < numArgs Then
+            Return False
+        End If
         retVal = ConvertToken(uSeqTokens(1), tok1)
         If retVal = False Then
             Return False
@@ -493,14 +499,15 @@ Public Class sequenceUI
         Dim numvalue As String
 
         inputToken = UCase(inputToken)
-        ' Input is upper-cased first, so "0x1f" and "0X1F" are both taken as hex.
+        ' Input is upper-cased first, so "0x1f" and "0X1F" are both taken as hex. A value that
+        ' converts to a negative Short, such as -1 or 0xFFFF, is refused.
         If Not inputToken.Contains("0X") Then
             ' Token is a string, but no "0x" value is contained.
             If IsNumeric(inputToken) Then
                 ' A decimal value above 32767 overflows Short here. The exception is not caught in
                 ' this class below ParseSequenceFile, whose Catch then ends the parse.
                 tokenValue = CShort(inputToken)
-                Return True
+                Return tokenValue >= 0
             Else
                 Return False
             End If
@@ -514,7 +521,7 @@ Public Class sequenceUI
                     ' Every "0X" is removed and "&H" prefixed. Example: "0x1F" gives "&H1F", which
                     ' is 31.
                     tokenValue = CShort("&H" & numvalue)
-                    Return True
+                    Return tokenValue >= 0
                 Else
                     Return False
                 End If

@@ -27,13 +27,18 @@ Public Class ScreenTests
         Ui.Run(Sub()
                    Dim f = Ui.Main()
                    Assert.Equal({"Clear Faults", "Sequence Example", "UV Trip"},
-                                seqObj.Where(Function(s) s IsNot Nothing).Select(Function(s) s.ScriptName.Trim()).OrderBy(Function(n) n).ToArray())
+                                seqObj.Where(Function(s) s IsNot Nothing).Select(Function(s) s.ScriptName).OrderBy(Function(n) n).ToArray())
+                   ' The format check lists each file's name for its caller, with no dialog.
+                   Dim listed() As seqFile = Nothing
+                   GetAllSequenceFiles(listed)
+                   Assert.Equal({"Clear Faults", "Sequence Example", "UV Trip"},
+                                listed.Where(Function(s) s.seqName IsNot Nothing).Select(Function(s) s.seqName).OrderBy(Function(n) n).ToArray())
                    Ui.SetDevice(&HA, 0)
                    f.btnSeqence.PerformClick()
-                   Dim panel = Ui.Find(Of GroupBox)(f.tabSequence, " UV Trip")
+                   Dim panel = Ui.Find(Of GroupBox)(f.tabSequence, "UV Trip")
                    Ui.Find(Of Button)(panel, "Execute").PerformClick()
                    Assert.Equal(&H97, Ui.Device(&HA))
-                   Assert.Contains("Executing sequence  UV Trip.", f.seqStatusRich.Text)
+                   Assert.Contains("Executing sequence UV Trip.", f.seqStatusRich.Text)
                    Assert.Contains("Tgt:08  WriteByte  Add:0x0A  WriteData:0x97", f.seqStatusRich.Text)
                    Assert.Contains("Tgt:08  ReadByte  Add:0x0A  ReadData:0x97", f.seqStatusRich.Text)
                    Assert.Contains("Delaying 100 msec.", f.seqStatusRich.Text)
