@@ -7,7 +7,7 @@ Partial Public Class MainForm
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub registerValue_KeyUp1(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles registerValue.KeyUp
+    Private Sub registerValue_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles registerValue.KeyUp
 
         Dim registerValue As New Windows.Forms.TextBox
 
@@ -111,7 +111,7 @@ ExitPoint:
     End Sub
 
 
-    Private Sub eeregisterValue_KeyUp1(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles eeregisterValue.KeyUp
+    Private Sub eeregisterValue_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles eeregisterValue.KeyUp
 
         Dim eeregisterValue As New Windows.Forms.TextBox
 
@@ -492,11 +492,11 @@ ExitPoint:
             insertbitControl.Text = eeRegisters(dataElement).regValue.ToString("X2")
 
             insertbitControl.Parent = parentContainer
-            ' eeregisterValue_KeyUp1 turns this Tag back into the eeRegisters index.
+            ' eeregisterValue_KeyUp turns this Tag back into the eeRegisters index.
             insertbitControl.Tag = dataElement.ToString
 
             ' change key handler to reflect editing in ram for rw registers
-            AddHandler insertbitControl.KeyUp, AddressOf eeregisterValue_KeyUp1
+            AddHandler insertbitControl.KeyUp, AddressOf eeregisterValue_KeyUp
             AddHandler insertbitControl.KeyDown, AddressOf eeregisterValue_KeyDown
 
             ToolTip1.SetToolTip(insertbitControl, "Get/Set Value of register " & EEIndextoRegister(dataElement) & ". Enter two hexadecimal characters to change.")
@@ -617,7 +617,7 @@ ExitPoint:
     End Sub
 
 
-    Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWriteEEPromtoFile.Click
+    Private Sub btnWriteEEPromtoFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWriteEEPromtoFile.Click
         Dim strmyfilename As String
 
         Dim SaveFileDialog1 As New SaveFileDialog

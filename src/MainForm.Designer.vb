@@ -13,7 +13,7 @@ Partial Class MainForm
         Me.textBoxTgtAddress = New System.Windows.Forms.TextBox
         Me.MenuStrip1 = New System.Windows.Forms.MenuStrip
         Me.FileMenu = New System.Windows.Forms.ToolStripMenuItem
-        Me.OpenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.ExitToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ViewMenu = New System.Windows.Forms.ToolStripMenuItem
         Me.ViewRegisterMenu = New System.Windows.Forms.ToolStripMenuItem
         Me.VIEWI2CProMenu = New System.Windows.Forms.ToolStripMenuItem
@@ -93,7 +93,7 @@ Partial Class MainForm
         Me.lblI2CCmd = New System.Windows.Forms.Label
         Me.txtI2CCmd = New System.Windows.Forms.TextBox
         Me.tabSequence = New System.Windows.Forms.TabPage
-        Me.btnSequence = New System.Windows.Forms.Button
+        Me.btnSequenceHelp = New System.Windows.Forms.Button
         Me.lblSeqLog = New System.Windows.Forms.Label
         Me.seqStatusRich = New System.Windows.Forms.RichTextBox
         Me.tabEEProm = New System.Windows.Forms.TabPage
@@ -120,7 +120,7 @@ Partial Class MainForm
         Me.btnEEProm = New System.Windows.Forms.Button
         Me.btnI2CPro = New System.Windows.Forms.Button
         Me.btnMainWindow = New System.Windows.Forms.Button
-        Me.btnSeqence = New System.Windows.Forms.Button
+        Me.btnSequence = New System.Windows.Forms.Button
         Me.SplitContainer1 = New System.Windows.Forms.SplitContainer
         Me.Panel1 = New System.Windows.Forms.Panel
         Me.lblTool = New System.Windows.Forms.Label
@@ -222,16 +222,16 @@ Partial Class MainForm
         '
         'FileMenu
         '
-        Me.FileMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.OpenToolStripMenuItem})
+        Me.FileMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ExitToolStripMenuItem})
         Me.FileMenu.Name = "FileMenu"
         Me.FileMenu.Size = New System.Drawing.Size(37, 20)
         Me.FileMenu.Text = "File"
         '
-        'OpenToolStripMenuItem
+        'ExitToolStripMenuItem
         '
-        Me.OpenToolStripMenuItem.Name = "OpenToolStripMenuItem"
-        Me.OpenToolStripMenuItem.Size = New System.Drawing.Size(92, 22)
-        Me.OpenToolStripMenuItem.Text = "Exit"
+        Me.ExitToolStripMenuItem.Name = "ExitToolStripMenuItem"
+        Me.ExitToolStripMenuItem.Size = New System.Drawing.Size(92, 22)
+        Me.ExitToolStripMenuItem.Text = "Exit"
         '
         'ViewMenu
         '
@@ -1104,7 +1104,7 @@ Partial Class MainForm
         'tabSequence
         '
         Me.tabSequence.BackColor = System.Drawing.SystemColors.Control
-        Me.tabSequence.Controls.Add(Me.btnSequence)
+        Me.tabSequence.Controls.Add(Me.btnSequenceHelp)
         Me.tabSequence.Controls.Add(Me.lblSeqLog)
         Me.tabSequence.Controls.Add(Me.seqStatusRich)
         Me.tabSequence.Location = New System.Drawing.Point(4, 14)
@@ -1113,14 +1113,14 @@ Partial Class MainForm
         Me.tabSequence.TabIndex = 6
         Me.tabSequence.Text = "Sequence"
         '
-        'btnSequence
+        'btnSequenceHelp
         '
-        Me.btnSequence.Image = My.Resources.Resources.Help_32
-        Me.btnSequence.Location = New System.Drawing.Point(880, 91)
-        Me.btnSequence.Name = "btnSequence"
-        Me.btnSequence.Size = New System.Drawing.Size(85, 36)
-        Me.btnSequence.TabIndex = 4
-        Me.btnSequence.UseVisualStyleBackColor = True
+        Me.btnSequenceHelp.Image = My.Resources.Resources.Help_32
+        Me.btnSequenceHelp.Location = New System.Drawing.Point(880, 91)
+        Me.btnSequenceHelp.Name = "btnSequenceHelp"
+        Me.btnSequenceHelp.Size = New System.Drawing.Size(85, 36)
+        Me.btnSequenceHelp.TabIndex = 4
+        Me.btnSequenceHelp.UseVisualStyleBackColor = True
         '
         'lblSeqLog
         '
@@ -1409,16 +1409,16 @@ Partial Class MainForm
         Me.ToolTip1.SetToolTip(Me.btnMainWindow, "Select Register Screen")
         Me.btnMainWindow.UseVisualStyleBackColor = True
         '
-        'btnSeqence
+        'btnSequence
         '
-        Me.btnSeqence.Font = New System.Drawing.Font("Microsoft Sans Serif", 10.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.btnSeqence.Location = New System.Drawing.Point(11, 236)
-        Me.btnSeqence.Name = "btnSeqence"
-        Me.btnSeqence.Size = New System.Drawing.Size(90, 56)
-        Me.btnSeqence.TabIndex = 3
-        Me.btnSeqence.Text = "Sequence"
-        Me.ToolTip1.SetToolTip(Me.btnSeqence, "Open sequence screen" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10))
-        Me.btnSeqence.UseVisualStyleBackColor = True
+        Me.btnSequence.Font = New System.Drawing.Font("Microsoft Sans Serif", 10.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnSequence.Location = New System.Drawing.Point(11, 236)
+        Me.btnSequence.Name = "btnSequence"
+        Me.btnSequence.Size = New System.Drawing.Size(90, 56)
+        Me.btnSequence.TabIndex = 3
+        Me.btnSequence.Text = "Sequence"
+        Me.ToolTip1.SetToolTip(Me.btnSequence, "Open sequence screen" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10))
+        Me.btnSequence.UseVisualStyleBackColor = True
         '
         'SplitContainer1
         '
@@ -1429,7 +1429,7 @@ Partial Class MainForm
         'SplitContainer1.Panel1
         '
         Me.SplitContainer1.Panel1.BackColor = System.Drawing.Color.Silver
-        Me.SplitContainer1.Panel1.Controls.Add(Me.btnSeqence)
+        Me.SplitContainer1.Panel1.Controls.Add(Me.btnSequence)
         Me.SplitContainer1.Panel1.Controls.Add(Me.btnEEProm)
         Me.SplitContainer1.Panel1.Controls.Add(Me.btnI2CPro)
         Me.SplitContainer1.Panel1.Controls.Add(Me.btnMainWindow)

@@ -233,8 +233,8 @@ Partial Public Class MainForm
     ''' <summary>
     ''' End stops the program at once, without raising the form closing events.
     ''' </summary>
-    Private Sub OpenToolStripMenuItem_Click(sender As Object, e As EventArgs) _
-    Handles OpenToolStripMenuItem.Click
+    Private Sub ExitToolStripMenuItem_Click(sender As Object, e As EventArgs) _
+    Handles ExitToolStripMenuItem.Click
         End
     End Sub
     Private Sub btnScanInterval_Click(sender As Object, e As EventArgs) Handles btnScanInterval.Click
@@ -561,7 +561,7 @@ Partial Public Class MainForm
     End Sub
 #End Region
 #Region "CommLog"
-    Private Sub btnCommLog_Click(sender As Object, e As EventArgs) Handles btnSeqence.Click
+    Private Sub btnSequence_Click(sender As Object, e As EventArgs) Handles btnSequence.Click
         ' Selecting tab 2 also raises SelectedIndexChanged when the tab changes, and that handler
         ' sets the same check marks.
         TabControl1.SelectTab(2)

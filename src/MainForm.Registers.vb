@@ -74,7 +74,7 @@ Partial Public Class MainForm
             ' The tag holds the rwRegisters index so the key handlers can find the register that
             ' belongs to this text box.
             registerTB.Tag = dataElement.ToString
-            AddHandler registerTB.KeyUp, AddressOf registerValue_KeyUp1
+            AddHandler registerTB.KeyUp, AddressOf registerValue_KeyUp
             AddHandler registerTB.KeyDown, AddressOf registerValue_KeyDown
             ToolTip1.SetToolTip(registerTB, "Get/Set value of register " + IndextoRegister(dataElement) + ". Enter two hexadecimal characters to change while not scanning.")
             rwRegisters(dataElement).textBoxObject = registerTB
@@ -494,7 +494,7 @@ Partial Public Class MainForm
         Return 0
     End Function
 
-    Private Sub ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ViewRegisterMenu.Click
+    Private Sub ViewRegisterMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ViewRegisterMenu.Click
         ' Tab 0 is the register view and tab 1 is the I2C view. Only one of the three view menu
         ' items is checked at a time.
         TabControl1.SelectTab(0)
@@ -502,7 +502,7 @@ Partial Public Class MainForm
         ViewRegisterMenu.Checked = True
         SequenceToolStripMenuItem.Checked = False
     End Sub
-    Private Sub ToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VIEWI2CProMenu.Click
+    Private Sub VIEWI2CProMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VIEWI2CProMenu.Click
         TabControl1.SelectTab(1)
         VIEWI2CProMenu.Checked = True
         ViewRegisterMenu.Checked = False

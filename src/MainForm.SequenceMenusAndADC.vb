@@ -102,13 +102,13 @@ Partial Public Class MainForm
         'Step 1:  Find out how many script files in the working directory.  Only show up to 8 in this tool.
         seq0.GetUserSequenceFileNames(ScriptNames, numberFiles)
         ' With more than 8 files, no entries are built at all. With 0 files, the loop does not run
-        ' and only the help button is hidden.
+        ' and only the Sequence button is hidden.
         If numberFiles > 8 Then
             MessageBox.Show("Maximum number of sequence files allowed is 8. Please remove some files in the directory My Documents\Northwind Devices\bq76940 that end with a .bqseq extension.", "Remove files with .bqseq extension.", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End If
         If numberFiles = 0 Then
-            Me.btnSeqence.Visible = False
+            Me.btnSequence.Visible = False
         End If
         For i = 0 To numberFiles - 1
             seq0.GetSeqHeaderKeyWords(ScriptNames(i), scriptname, seqdescription) 'Get and save the description and NAme from the files.
@@ -129,7 +129,7 @@ Partial Public Class MainForm
     End Sub
 
 
-    Private Sub btnSequence_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSequence.Click
+    Private Sub btnSequenceHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSequenceHelp.Click
         'Open a form that contains the sequence help file. this file contains the sequence language definitions and instructions for writing scripts.
         Try
             ' The help file is loaded from the application's startup folder. Any failure, such as

@@ -38,7 +38,7 @@ Partial Public Class MainForm
 	Friend WithEvents lblAcquire As System.Windows.Forms.Label
 	Friend WithEvents gbConfig As System.Windows.Forms.GroupBox
 	Friend WithEvents lblLogging As System.Windows.Forms.Label
-	Friend WithEvents btnSeqence As System.Windows.Forms.Button
+	Friend WithEvents btnSequence As System.Windows.Forms.Button
 	Friend WithEvents tabSequence As System.Windows.Forms.TabPage
 	Friend WithEvents btnEEtoanalog As System.Windows.Forms.Button
 	Friend WithEvents gbEEWriteEEProm As System.Windows.Forms.GroupBox
@@ -46,7 +46,7 @@ Partial Public Class MainForm
 	Friend WithEvents lblWriteVoltage As System.Windows.Forms.Label
 	Friend WithEvents seqStatusRich As System.Windows.Forms.RichTextBox
 	Friend WithEvents lblSeqLog As System.Windows.Forms.Label
-	Friend WithEvents btnSequence As System.Windows.Forms.Button
+	Friend WithEvents btnSequenceHelp As System.Windows.Forms.Button
 	Friend WithEvents SequenceToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
 	Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
 	Friend WithEvents ToolStrip769x0Links As System.Windows.Forms.ToolStripMenuItem

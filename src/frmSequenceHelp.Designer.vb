@@ -23,7 +23,7 @@ Partial Class frmSequenceHelp
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.RichSeqHelp = New System.Windows.Forms.RichTextBox()
-        Me.Button1 = New System.Windows.Forms.Button()
+        Me.btnClose = New System.Windows.Forms.Button()
         Me.SuspendLayout()
         '
         'RichSeqHelp
@@ -34,14 +34,14 @@ Partial Class frmSequenceHelp
         Me.RichSeqHelp.TabIndex = 0
         Me.RichSeqHelp.Text = ""
         '
-        'Button1
+        'btnClose
         '
-        Me.Button1.Location = New System.Drawing.Point(386, 504)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(93, 35)
-        Me.Button1.TabIndex = 1
-        Me.Button1.Text = "Close"
-        Me.Button1.UseVisualStyleBackColor = True
+        Me.btnClose.Location = New System.Drawing.Point(386, 504)
+        Me.btnClose.Name = "btnClose"
+        Me.btnClose.Size = New System.Drawing.Size(93, 35)
+        Me.btnClose.TabIndex = 1
+        Me.btnClose.Text = "Close"
+        Me.btnClose.UseVisualStyleBackColor = True
         '
         'frmSequenceHelp
         '
@@ -49,7 +49,7 @@ Partial Class frmSequenceHelp
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.CausesValidation = False
         Me.ClientSize = New System.Drawing.Size(881, 546)
-        Me.Controls.Add(Me.Button1)
+        Me.Controls.Add(Me.btnClose)
         Me.Controls.Add(Me.RichSeqHelp)
         Me.MaximizeBox = False
         Me.MinimizeBox = False
@@ -61,5 +61,5 @@ Partial Class frmSequenceHelp
 
     End Sub
     Friend WithEvents RichSeqHelp As System.Windows.Forms.RichTextBox
-    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents btnClose As System.Windows.Forms.Button
 End Class

@@ -34,7 +34,7 @@ Public Class ScreenTests
                    Assert.Equal({"Clear Faults", "Sequence Example", "UV Trip"},
                                 listed.Where(Function(s) s.seqName IsNot Nothing).Select(Function(s) s.seqName).OrderBy(Function(n) n).ToArray())
                    Ui.SetDevice(&HA, 0)
-                   f.btnSeqence.PerformClick()
+                   f.btnSequence.PerformClick()
                    Dim panel = Ui.Find(Of GroupBox)(f.tabSequence, "UV Trip")
                    Ui.Find(Of Button)(panel, "Execute").PerformClick()
                    Assert.Equal(&H97, Ui.Device(&HA))
@@ -60,7 +60,7 @@ Public Class ScreenTests
                                  Ui.Press(d, "Close")
                              End Sub)
                    f.SequenceToolStripMenuItem.PerformClick()
-                   f.btnSequence.PerformClick()
+                   f.btnSequenceHelp.PerformClick()
                    f.btnMainWindow.PerformClick()
                    Assert.Contains("readbyte ADDRESS", help)
                    Assert.True(f.Enabled)
