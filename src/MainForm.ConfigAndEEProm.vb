@@ -9,13 +9,11 @@ Partial Public Class MainForm
     ''' <remarks></remarks>
     Private Sub registerValue_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles registerValue.KeyUp
 
-        Dim registerValue As New Windows.Forms.TextBox
+        Dim registerValue As Windows.Forms.TextBox
 
         Dim StatusI2c As Integer
         Dim StatusI2c2 As Integer
         Dim newRegValue As Byte
-        Dim oldRegValue As Short
-        Dim regNumber As String
         Dim holdRegVal As Byte
 
         ' SuspendScan and ResumeScan stay balanced on every path: the write branch suspends and
@@ -23,7 +21,6 @@ Partial Public Class MainForm
         SuspendScan()
 
         registerValue = CType(sender, System.Windows.Forms.TextBox)
-        regNumber = CType(registerValue.Tag, String)
         registerValue.BackColor = Color.White
 
         If Len(registerValue.Text) = 1 Then
@@ -36,7 +33,6 @@ Partial Public Class MainForm
             If HexValidate(registerValue.Text) Then
                 ' write byte to tab 0
                 SuspendScan()
-                oldRegValue = rwRegisters(CType(registerValue.Tag, Integer)).regValue
                 ' Two hex digits always fit a Byte: "3F" becomes "&h3F", which converts to 63, and
                 ' "FF" gives 255.
                 newRegValue = CType("&h" & registerValue.Text, Byte)
@@ -65,7 +61,7 @@ Partial Public Class MainForm
                 If (VerifyWritesToolStripMenuItem.Checked) Then
 
                     newRegValue = 0
-                    StatusI2c2 = ReadI2CByte(commAdp.dataPipeName, CType(rwRegisters(CType(registerValue.Tag, Integer)).regAddress, Short), newRegValue, gTargetAddress)
+                    StatusI2c2 = ReadI2CByte(commAdp.dataPipeName, rwRegisters(CType(registerValue.Tag, Integer)).regAddress, newRegValue, gTargetAddress)
                     If StatusI2c2 <> 0 Then
                         'Problem in read of I2C register, exit with error
                         UpdateCommMessage(StatusI2c2)
@@ -93,8 +89,8 @@ Partial Public Class MainForm
 
                 For i = 0 To 1
                     ' Validate character
-                    tempChar = CType(registerValue.Text, String)(i)
-                    If Not IsCharHexType(CType(tempChar, String)) Then
+                    tempChar = registerValue.Text(i)
+                    If Not IsCharHexType(tempChar) Then
                         ' Invalid char, display message with offending char
                         registerValue.SelectionStart = i
                         registerValue.SelectionLength = i + 1
@@ -113,7 +109,7 @@ ExitPoint:
 
     Private Sub eeregisterValue_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles eeregisterValue.KeyUp
 
-        Dim eeregisterValue As New Windows.Forms.TextBox
+        Dim eeregisterValue As Windows.Forms.TextBox
 
         eeregisterValue = CType(sender, System.Windows.Forms.TextBox)
 
@@ -143,8 +139,8 @@ ExitPoint:
                 Dim i As Integer
                 For i = 0 To 1
                     ' Validate character
-                    tempChar = CType(eeregisterValue.Text, String)(i)
-                    If Not IsCharHexType(CType(tempChar, String)) Then
+                    tempChar = eeregisterValue.Text(i)
+                    If Not IsCharHexType(tempChar) Then
                         ' Invalid char, display message with offending char
                         eeregisterValue.SelectionStart = i
                         eeregisterValue.SelectionLength = i + 1
@@ -198,7 +194,7 @@ ExitPoint:
                 MessageBox.Show(Me, "Value of register " & rwRegisters(regAddress).regName & " is blank. Please enter a hex value and retry.", "Correct Entry", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Exit Sub
             Else
-                holdRegisters(rwRegisters(regAddress).regAddress) = CType(Str("&H" & rwRegisters(regAddress).textBoxObject.Text), Byte)
+                holdRegisters(rwRegisters(regAddress).regAddress) = CType("&H" & rwRegisters(regAddress).textBoxObject.Text, Byte)
             End If
         Next
         ' Now write new register values to device.
@@ -304,7 +300,7 @@ ExitPoint:
             ' lblCRCMode keeps its designer text.
             If tempStatus = 0 Then
                 ' we have an open adapter, now read config ram.
-                tempStatus = ReadI2CByte(commAdp.dataPipeName, CType(80, Short), tmpVal, gTargetAddress)
+                tempStatus = ReadI2CByte(commAdp.dataPipeName, &H50, tmpVal, gTargetAddress)
                 If tempStatus = 0 Then
                     If (tmpVal And 128) = 128 Then
                         gCRCEnabled = True
@@ -348,7 +344,7 @@ ExitPoint:
             MessageBox.Show("Exception during setup of sequence display. Error message is: " & excep.Message)
         End Try
 
-        lblScanInterval.Text = "Interval " & CType(Scan_Timer.Interval, String) & " msec"
+        lblScanInterval.Text = "Interval " & Scan_Timer.Interval & " msec"
 
         ' Start Scan Timer
         Scan_Timer.Start()
@@ -666,11 +662,11 @@ ExitPoint:
                 ' While we haven't entered test mode and retry counter is less than max allowed retries.
                 ' write test code, wait 10 ms to let I2C process do its thing, then increment the counter and read until either we enter test mode or exceed the max retries.
 
-                WriteI2CByte(commAdp.dataPipeName, CType(100, Short), &H7E, gTargetAddress)
+                WriteI2CByte(commAdp.dataPipeName, &H64, &H7E, gTargetAddress)
                 ' Let device enter test mode by delaying 10 ms
                 Sleep(10)
                 retryCounter = retryCounter + 1
-                ReadI2CByte(commAdp.dataPipeName, CType(100, Short), tempVal, gTargetAddress)
+                ReadI2CByte(commAdp.dataPipeName, &H64, tempVal, gTargetAddress)
                 ' delay 100 ms to let I2C process clear
                 Sleep(100)
             End While
@@ -684,16 +680,16 @@ ExitPoint:
 
             ' Unlock eeprom writing by writing to address $40 the value $A5 then the value $02
             tempVal = 0
-            ' The unlock writes, the data writes and the writes to address 68 run in a fixed order
+            ' The unlock writes, the data writes and the writes to address 0x44 run in a fixed order
             ' with pauses between them; keep both the order and the delays when changing this
             ' sequence.
-            WriteI2CByte(commAdp.dataPipeName, CType(64, Short), &HA5, gTargetAddress)
-            ReadI2CByte(commAdp.dataPipeName, CType(64, Short), tempVal, gTargetAddress)
+            WriteI2CByte(commAdp.dataPipeName, &H40, &HA5, gTargetAddress)
+            ReadI2CByte(commAdp.dataPipeName, &H40, tempVal, gTargetAddress)
 
             ' delay 100 ms to let I2C process clear
 
             Sleep(100)
-            WriteI2CByte(commAdp.dataPipeName, CType(68, Short), &H2, gTargetAddress)
+            WriteI2CByte(commAdp.dataPipeName, &H44, &H2, gTargetAddress)
             ' delay 100 ms to let I2C process clear
 
             Sleep(10)
@@ -707,18 +703,18 @@ ExitPoint:
                 ' Each EEPROM byte goes to address 0x17 plus twice its index, so index 0 lands at
                 ' 0x17, index 1 at 0x19 and index 10 at 0x2B; only odd addresses in this range are
                 ' written.
-                WriteI2CByte(commAdp.dataPipeName, CType(&H17 + tempWord, Short), newEEProm(regAddress), gTargetAddress)
+                WriteI2CByte(commAdp.dataPipeName, &H17 + tempWord, newEEProm(regAddress), gTargetAddress)
                 tempWord = tempWord + 2
             Next
-            WriteI2CByte(commAdp.dataPipeName, CType(&H2F, Short), newEEProm(regAddress), gTargetAddress)
-            WriteI2CByte(commAdp.dataPipeName, CType(68, Short), &H6, gTargetAddress)
+            WriteI2CByte(commAdp.dataPipeName, &H2F, newEEProm(regAddress), gTargetAddress)
+            WriteI2CByte(commAdp.dataPipeName, &H44, &H6, gTargetAddress)
 
             Sleep(200)
 
-            WriteI2CByte(commAdp.dataPipeName, CType(68, Short), &H2, gTargetAddress)
-            WriteI2CByte(commAdp.dataPipeName, CType(68, Short), &H0, gTargetAddress)
-            WriteI2CByte(commAdp.dataPipeName, CType(68, Short), &H1, gTargetAddress)
-            WriteI2CByte(commAdp.dataPipeName, CType(68, Short), &H0, gTargetAddress)
+            WriteI2CByte(commAdp.dataPipeName, &H44, &H2, gTargetAddress)
+            WriteI2CByte(commAdp.dataPipeName, &H44, &H0, gTargetAddress)
+            WriteI2CByte(commAdp.dataPipeName, &H44, &H1, gTargetAddress)
+            WriteI2CByte(commAdp.dataPipeName, &H44, &H0, gTargetAddress)
             Sleep(20)
 
             ' re-enable controls

@@ -134,7 +134,6 @@ Partial Public Class MainForm
     End Sub
     Private Sub btnWriteI2CData_Click(sender As Object, e As EventArgs) Handles btnWriteI2CData.Click
         Dim cmd As Short
-        Dim tmpnumBytes As Short
         Dim numBytes As Short
         Dim dataarr(256) As Byte
         Dim strhex As String
@@ -167,8 +166,7 @@ Partial Public Class MainForm
         ' After noise characters are removed, each pair of hex digits becomes one byte. For
         ' example, "0A1F" gives 0x0A and 0x1F with numBytes = 2. The length is known to be even
         ' here, so halving it is exact.
-        tmpnumBytes = Len(nextchar)
-        numBytes = tmpnumBytes / 2
+        numBytes = Len(nextchar) / 2
         For i = 0 To numBytes - 1
             strhex = "&H" & Mid(nextchar, i * 2 + 1, 2)
             dataarr(i) = CByte(strhex)
@@ -238,9 +236,6 @@ Partial Public Class MainForm
         End
     End Sub
     Private Sub btnScanInterval_Click(sender As Object, e As EventArgs) Handles btnScanInterval.Click
-        Dim oldInterval As Integer
-
-        oldInterval = Scan_Timer.Interval
         frmTimeInterval.txtTimeInterval.Text = CStr(Scan_Timer.Interval)
         frmTimeInterval.lblInterval.Text = "Enter new scan interval in milliseconds. Minimum is 250 msec."
         ' The dialog is modal, so this handler waits until the new interval has been entered or
@@ -268,7 +263,6 @@ Partial Public Class MainForm
         'This routine is used to enter test mode for IDDQ testing. The sequence is 64, 126, 165
         'CB sent down is 165 when test mode appropriately entered.
         Dim CB As Byte
-        Dim lockCB() As Byte = {&HA5S, &HA5S}
         Dim cnt As Integer
         Dim RtnError As Integer
         Dim maxTries As Integer = 5
@@ -426,7 +420,6 @@ Partial Public Class MainForm
         Dim FileWriter As System.IO.StreamWriter
         Dim TextLine As String
         Dim currtime As String
-        Dim rtnError As Exception
 
         t1 = DateTime.Now
         TextLine = ""
@@ -533,9 +526,8 @@ Partial Public Class MainForm
             writingLogFile = False
         Catch ex As Exception
             writingLogFile = False
-            rtnError = ex
             MessageBox.Show("Unable to open log file named " & frmLogging.logFileName _
-                    & " Error message is " & rtnError.Message.ToString & " Logging is halted!", _
+                    & " Error message is " & ex.Message.ToString & " Logging is halted!", _
                     "Write Log File")
             frmLogging.loggingActive = False
         End Try
@@ -604,9 +596,9 @@ Partial Public Class MainForm
         RtnError = ReadI2CByte(commAdp.dataPipeName, &H44, cb, gTargetAddress)
         ' Writing 0 and then 1 to register 0x44, with a 30 ms pause after each write, gives a
         ' 0-to-1 change on that register. The value read into cb just before is not used.
-        RtnError = WriteI2CByte(commAdp.dataPipeName, &H44, CByte(0), gTargetAddress)
+        RtnError = WriteI2CByte(commAdp.dataPipeName, &H44, 0, gTargetAddress)
         Sleep(30)
-        RtnError = WriteI2CByte(commAdp.dataPipeName, &H44, CByte(1), gTargetAddress)
+        RtnError = WriteI2CByte(commAdp.dataPipeName, &H44, 1, gTargetAddress)
         Sleep(30)
         'exit lock mode
         RtnError = WriteI2CByte(commAdp.dataPipeName, &H40, 0, gTargetAddress)

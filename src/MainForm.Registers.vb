@@ -173,7 +173,7 @@ Partial Public Class MainForm
     '*
     '*******************************************************************************************************
     Public Sub bitEventHandler(ByVal sender As Object, ByVal e As System.EventArgs)
-        Dim bitLabel As New Label
+        Dim bitLabel As Label
         Dim parameterString As String, parameters() As Object
         Dim rForm As New frmRegisterBit
 
@@ -201,10 +201,9 @@ Partial Public Class MainForm
         rForm.Dispose()
     End Sub
     Public Sub eebitClickHandler(ByVal sender As Object, ByVal e As System.EventArgs)
-        Dim bitLabel As New Label
+        Dim bitLabel As Label
         Dim parameterString As String, parameters() As Object
         Dim dataString As String
-        Dim rForm = New frmRegisterBit
         Dim bitMask As Byte
         Dim dataValueword As Short, updatedData As Short
 
@@ -448,10 +447,10 @@ Partial Public Class MainForm
     End Function
 
     Friend Function UpdateOnerwRegister(ByVal regNumber As Integer, ByVal regValue As Short) As Integer
-        Dim lbl As New Label
+        Dim lbl As Label
         Dim j, k As Integer
         Dim dataValue As Byte
-        Dim TBText As New TextBox
+        Dim TBText As TextBox
 
         Try
             ' Only the low byte drives the bit colours. For example, &H1A5 lights the bits of
@@ -566,7 +565,7 @@ Partial Public Class MainForm
                 For i = 0 To UBound(roRegisters)
                     If roRegisters(i).displayActive Then
                         rows = .Rows
-                        rows.Add(New Object() {roRegisters(i).regName, CType(0, String), roRegisters(i).dispUnits})
+                        rows.Add(New Object() {roRegisters(i).regName, "0", roRegisters(i).dispUnits})
                         lastrow = .RowCount - 1
                         row = .Rows(lastrow)
                         'Add the index into roRegisters() array
@@ -630,7 +629,7 @@ Partial Public Class MainForm
         '**************************************************************************************
         '*  Set CC status on the control tab
         '**************************************************************************************
-        If (dataValue And &H60) = 0 = True Then
+        If (dataValue And &H60) = 0 Then
             rbccOff.Checked = True
         ElseIf (dataValue And &H20) = &H20 Then
             rbccOneShot.Checked = True
@@ -732,10 +731,10 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub eeregisterValue_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles eeregisterValue.KeyDown
-        If e.KeyCode = Keys.Enter = True Then
+        If e.KeyCode = Keys.Enter Then
             Dim i As Integer
             Dim c As String
-            Dim tb As New TextBox
+            Dim tb As TextBox
             tb = CType(sender, TextBox)
             ' Only a complete two-character entry is checked when Enter is pressed. A shorter
             ' entry is ignored here.
@@ -754,10 +753,10 @@ Partial Public Class MainForm
         End If
     End Sub
     Private Sub registerValue_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles registerValue.KeyDown
-        If e.KeyCode = Keys.Enter = True Then
+        If e.KeyCode = Keys.Enter Then
             Dim i As Integer
             Dim c As String
-            Dim tb As New TextBox
+            Dim tb As TextBox
             tb = CType(sender, TextBox)
             If Len(tb.Text) = 2 Then
                 If HexValidate(tb.Text) Then Exit Sub   'value OK

@@ -36,9 +36,9 @@ Partial Public Class MainForm
         'Write all zero bytes to EEPROM. 
         ' Unlock EEPROM through register 0x7E with value 0xA5
         EnableDisableEEPromUIControls(False)
-        bq76940.modEVComm.WriteI2CByte(GlobalConstants.commAdp.dataPipeName, 64, 0, GlobalConstants.gTargetAddress) 'clear bit
-        bq76940.modEVComm.WriteI2CByte(GlobalConstants.commAdp.dataPipeName, 64, 126, GlobalConstants.gTargetAddress) 'set lock
-        bq76940.modEVComm.WriteI2CByte(GlobalConstants.commAdp.dataPipeName, 64, 165, GlobalConstants.gTargetAddress) '0xA5
+        modEVComm.WriteI2CByte(GlobalConstants.commAdp.dataPipeName, 64, 0, GlobalConstants.gTargetAddress) 'clear bit
+        modEVComm.WriteI2CByte(GlobalConstants.commAdp.dataPipeName, 64, 126, GlobalConstants.gTargetAddress) 'set lock
+        modEVComm.WriteI2CByte(GlobalConstants.commAdp.dataPipeName, 64, 165, GlobalConstants.gTargetAddress) '0xA5
         ' The read-back of register 64 must equal 0xA5 before anything is erased. A nonzero status
         ' or any other value returns early with the EEPROM untouched, and each early exit
         ' re-enables the controls that were disabled above.
@@ -94,9 +94,8 @@ Partial Public Class MainForm
         Dim tabheight As Integer
         Dim seq0 As New sequenceUI
         Dim scriptname, seqdescription As String
-        Dim ctr As Integer
 
-        tabheight = CInt(tabSequence.Size.Height)
+        tabheight = tabSequence.Size.Height
         scriptname = ""
         seqdescription = ""
         'Step 1:  Find out how many script files in the working directory.  Only show up to 8 in this tool.
@@ -231,8 +230,8 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub txtADCOffset_KeyDown(sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtADCOffset.KeyDown
-        ' KeyValue 13 is the Enter key, and every other key is ignored.
-        If e.KeyValue = 13 Then
+        ' Only the Enter key is handled, and every other key is ignored.
+        If e.KeyValue = Keys.Enter Then
             If IsNumeric(txtADCOffset.Text) Then
                 If CType(txtADCOffset.Text, Integer) < -127 Or CType(txtADCOffset.Text, Integer) > 128 Then
                     MessageBox.Show("ADC Offset entered is out of range. Allowed range is an integer value between -127 and 128 mVolts.", "ADC Offset Error")

@@ -3,14 +3,11 @@ Public Class frmRegisterBit
         'this sub sets or clears this bit and commits it.
 
         Dim UpdateValue As Byte
-        Dim boolError As Integer
-        Dim bitValue As New System.Windows.Forms.Label
-        bitValue = rwRegisters(MainForm.dataIndex).lblControls(MainForm.bitIndex)
+        Dim errorStatus As Integer
         Dim regNumber As Short = MainForm.dataIndex
         ' This is the mask for the one bit to change, e.g. bitIndex 3 gives 8. A bitIndex above 7
         ' overflows the Byte.
         Dim wBitValue As Byte = 2 ^ MainForm.bitIndex
-        Dim bitString As String = bitValue.Text
         If rbSetBit.Checked = True Then
             ' Setting gives the same value as the mask and clearing gives zero, so no other bit is
             ' ever set here.
@@ -19,9 +16,9 @@ Public Class frmRegisterBit
             UpdateValue = 0
         End If
         ' A nonzero result is an error code, and the dialog still closes afterward.
-        boolError = ChangeRegister(commAdp.dataPipeName, regNumber, UpdateValue, wBitValue)
-        If boolError <> 0 Then
-            MsgBox("Error updating value in device. The error message is " & TranslateError(boolError))
+        errorStatus = ChangeRegister(commAdp.dataPipeName, regNumber, UpdateValue, wBitValue)
+        If errorStatus <> 0 Then
+            MsgBox("Error updating value in device. The error message is " & TranslateError(errorStatus))
         End If
         Me.Close()
     End Sub
@@ -34,10 +31,7 @@ Public Class frmRegisterBit
         Dim regName As String
         regName = MainForm.IndextoRegister(MainForm.dataIndex)
         Dim parameterName As String
-        Dim sMsg As String
         parameterName = MainForm.GetBitName(MainForm.dataIndex, MainForm.bitIndex)
-        sMsg = " Register:  " & regName & vbCrLf & " Bit Name: " & parameterName & _
-               vbCrLf & " Bit Position: " & MainForm.bitIndex.ToString & vbCrLf & vbCrLf
         'gives information regarding the register, parameter, bit name and position
         lblRegisterName.Text = "Register: " + regName
         lblBitName.Text = "Parameter: " + parameterName + "   Bit " + MainForm.bitIndex.ToString

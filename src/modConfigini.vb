@@ -15,7 +15,6 @@ Module modConfigini
         ' The one buffer is reused for every key. Its capacity of 1024 matches the size passed to
         ' each call, so longer values come back cut short.
         Dim sresult As New StringBuilder("A", 1024)
-        Dim returnstring(1024) As Byte
         Dim regnumber As String
         Dim ret As Integer
         Dim sRegConfigFile As String = My.Application.Info.DirectoryPath & "\RegConfig.ini"
@@ -166,13 +165,13 @@ Module modConfigini
     ''' both the address text box and gTargetAddress.
     ''' </summary>
     Sub ReadInitIniFile()
-        Dim sestIniFile As String = My.Application.Info.DirectoryPath & "\" & "bq76940Settings.ini"
+        Dim settingsIniFile As String = My.Application.Info.DirectoryPath & "\" & "bq76940Settings.ini"
         Dim ret As Integer
         Dim tgtAddress As Integer
 
-        If System.IO.File.Exists(sestIniFile) Then
+        If System.IO.File.Exists(settingsIniFile) Then
             'Get the I2C address
-            tgtAddress = GetPrivateProfileInt("Config", "TargetAddress", 8, sestIniFile)
+            tgtAddress = GetPrivateProfileInt("Config", "TargetAddress", 8, settingsIniFile)
             ' A value of 0 skips the update and keeps whatever address the text box already holds.
             If tgtAddress <> 0 Then
                 ' Only 0 to 127 fit a 7-bit I2C address. Leaving here also skips the StartupDevice
@@ -190,7 +189,7 @@ Module modConfigini
                 End If
             End If
             'Get the startup device, currently bq76940 is the only valid choice.
-            ret = GetPrivateProfileInt("Config", "StartupDevice", 0, sestIniFile)
+            ret = GetPrivateProfileInt("Config", "StartupDevice", 0, settingsIniFile)
         Else 'Force target address to be the default address.
             ' With no settings file, the text box contents are doubled the same way as above.
             gTargetAddress = CType(CShort(MainForm.textBoxTgtAddress.Text) * 2, Short)
@@ -207,11 +206,11 @@ Module modConfigini
 
         Try
             Dim userDir As String = GetUserAppDir()
-            Dim ts = userDir & "\" & "CalteZa" & "\" & "bq76940" & "\" & "sequence" & "\"
-            If Directory.Exists(ts) Then
+            Dim seqFolder = userDir & "\" & "CalteZa" & "\" & "bq76940" & "\" & "sequence" & "\"
+            If Directory.Exists(seqFolder) Then
                 ' Only .bqseq files directly in the sequence folder are listed. Subfolders are not
                 ' searched.
-                seqfileArray = Directory.GetFiles(ts, "*." & "bqseq")
+                seqfileArray = Directory.GetFiles(seqFolder, "*." & "bqseq")
                 ReDim sequenceFiles(seqfileArray.Count)
 
                 For Each fName In seqfileArray
@@ -271,8 +270,6 @@ Module modConfigini
             nameList = Trim(tArray(1))
             seqFilestructure.seqName = nameList
         End If
-
-        Dim uc As String = UCase(seqLine)
 
     End Sub
 End Module

@@ -97,10 +97,8 @@ Module modEVComm
         Dim returnCode As Short
         Dim exitCode As Integer
         Dim i, intValueRead As Integer, numBytesRead As Int16
-        Dim wordOut As Int16
         Dim outByte(128) As Byte
         Dim wordReturnCode As Integer
-        Dim input As String
         returnCode = 0
         intValueRead = 0
         exitCode = SDKWriteMACReadBlock(commAdp.dataPipeName, 0S, 2S, wordReturnCode, 0S, &H23S, outByte, 128S, numBytesRead, SMBTGTADDRESS)
@@ -129,13 +127,8 @@ Module modEVComm
     Public Function OpenFirstFreeDevice() As Boolean
         Dim allDevicesFound As Integer
         Dim deviceNames(2000) As Byte
-        Dim deviceName(512) As Byte
         Dim i As Integer
         Dim retcode As Integer
-        Dim deviceRevision(2) As Byte
-        deviceRevision(0) = 0
-        deviceRevision(1) = 0
-        deviceRevision(2) = 0
         GetAllFreeBoards(16, allDevicesFound, deviceNames, 1000) ' Call bq80xrw.DLL function to see if anything is attached
         If allDevicesFound >= 1 Then 'if true there is at least 1 'Unused' EVM attached
             ' Only bytes 0 to 256 are searched for a comma; a list with no comma there goes to
@@ -245,25 +238,13 @@ Module modEVComm
     ''' 0 on success.
     ''' </summary>
     Friend Function OpenAdapter() As Integer
-        Dim numBytes As Integer
         Dim exitcode As Integer
         Dim numDevicesFound As Integer
         Dim maxDevices As Integer = 8
-        Dim allDevices() As Byte
-        Dim status As Boolean
-        Dim BoardName As String
-        Dim priorityDeviceName(1024) As Byte
-        Dim deviceNameArray(1024) As Byte
-        Dim gcmdPipeName(1024) As Byte
-        Dim gDataPipeName(1024) As Byte
         ' This local array hides the module's public devName string, which this function leaves
         ' unchanged.
         Dim devName(1024) As Byte
         Dim deviceNames(2048) As Byte
-        Dim returnCode As Integer
-
-        ReDim allDevices(1024)
-        BoardName = "Cmd pipe                                                                  "
 
         '---------------- Application Code ---------------
         exitcode = GetAllFreeBoards(maxDevices, numDevicesFound, deviceNames, 2048)
@@ -300,7 +281,6 @@ Module modEVComm
         Dim byteIndex As Integer
         Dim regValues(256) As Byte
         Dim simpleBytes(128) As Byte
-        Dim word As Int16
         Dim data As Integer
         Dim register As Int16
         Dim numregtoRead As Short = 10
@@ -322,7 +302,6 @@ Module modEVComm
                 Next
             Else
                 For register = 0 To UBound(GlobalConstants.rwRegisters)
-                    word = GlobalConstants.rwRegisters(register).regValue
                     GlobalConstants.rwRegisters(register).textBoxObject.BackColor = Color.White
                     ' Only displayActive entries take the new value; the others keep their old
                     ' regValue and text, though every box is set white.
@@ -428,7 +407,6 @@ Module modEVComm
         Dim exitCode As Integer
         Dim Xdata As Byte
         Dim regtoWrite As Short
-        Dim i As Short = 0
         Dim setVal As Short = 0
 
         exitCode = 0 'assume all func
@@ -495,11 +473,9 @@ Module modEVComm
         Dim newReading As Double = 0.0
         Dim newValue As String = ""
         Dim numScell As Integer
-        Dim scellreal As Integer
         Dim workingValue As Integer
         Dim cell As Integer
         Dim stackRead As Integer
-        Dim batteryReading As Integer
         numScell = 0
         Try
 
@@ -564,10 +540,8 @@ Module modEVComm
 
         Catch ex As Exception
             MsgBox("Error converting raw cal value to a number. Error message was " & ex.Message)
-            ConvertMeasurement = ""
             Return ""
         End Try
-        ConvertMeasurement = newValue
         Return newValue
     End Function
 
@@ -644,13 +618,12 @@ Module modEVComm
             exitCode = ReadI2CBlock(GlobalConstants.commAdp.dataPipeName, GlobalConstants.eeRegisters(0).regAddress, regValues, 11, gTargetAddress)
             UpdateCommMessage(exitCode)
             If exitCode <> 0 Then
-                Dim returnCode As Integer = exitCode
                 For regIndex = 0 To 10
                     GlobalConstants.eeRegisters(regIndex).regValueInvalid = True
                     GlobalConstants.eeRegisters(regIndex).textBoxObject.Text = ""
                     UpdateEEPromDisplayBits(regIndex)
                 Next
-                Return returnCode
+                Return exitCode
             Else
                 For regIndex = 0 To 10
                     GlobalConstants.eeRegisters(regIndex).regValue = regValues(regIndex)
@@ -677,7 +650,7 @@ Module modEVComm
         Dim LabelBox As Label
         Dim regValue As Byte
 
-        regValue = CInt(GlobalConstants.eeRegisters(regIndex).regValue) And 255
+        regValue = GlobalConstants.eeRegisters(regIndex).regValue And 255
 
         For bitIndex = 0 To 7
             LabelBox = GlobalConstants.eeRegisters(regIndex).lblControls(bitIndex)
@@ -711,9 +684,7 @@ Module modEVComm
     Friend Function ReadI2CBlock(ByVal dataPipeName() As Byte, ByVal address As Short, ByRef yBytes() As Byte, ByVal numBytestoRead As Short, ByVal tgtAddress As Short) As Integer
         Dim exitCode As Integer
         Dim numBytes As Short = 0
-        Dim numBytes2 As Short = 0
         Dim crcBytes(128) As Byte
-        Dim crcBytes2(128) As Byte
         Dim i As Integer
         Dim numExtraBytes As Short = 0
 
@@ -803,11 +774,10 @@ Module modEVComm
     End Function
 
     Friend Function WriteI2CBlock(ByVal dataPipeName() As Byte, ByVal address As Short, ByRef yBytes() As Byte, ByVal numBytestoWrite As Short, ByVal tgtAddress As Short) As Integer
-        Dim i, dataArrayIndex As Integer
+        Dim i As Integer
         Dim exitCode As Integer
         Dim bytetoSend(256) As Byte
         Dim byteCounter As Integer
-        Dim j As Integer
         Dim msgCRCBytes(256) As Byte
         If Not IsDataChannelValid(dataPipeName) Then
             WriteI2CBlock = 1236
@@ -897,9 +867,6 @@ Module modEVComm
     ''' </summary>
     Public Function WriteI2CByte(ByVal dataPipeName() As Byte, ByVal address As Short, ByRef bytetoWrite As Byte, ByVal tgtAddress As Short) As Integer
         Dim exitCode As Integer
-        Dim numBytestoWrite As Short
-        Dim yBytes(128) As Byte
-        numBytestoWrite = 1
         Dim bytetoSend(256) As Byte
         If Not IsDataChannelValid(dataPipeName) Then
             UpdateCommMessage(1236)
@@ -1041,12 +1008,12 @@ Module modEVComm
         'Set variables for CRC processing
         Dim m As Integer
         Dim CRCthis As Byte = 0
-        Dim tempCRCtemp As Byte
+        Dim tableIndex As Byte
         ' One table lookup per byte, starting from 0 with no final XOR; dataLength 0 returns 0.
         ' Only the first dataLength bytes are used, so a larger scratch array can be reused.
         For m = 0 To dataLength - 1
-            tempCRCtemp = myData(m) Xor CRCthis          'XOR the data word against the last iteration of the CRCthis value
-            CRCthis = CRC256Lookup(tempCRCtemp)          'Set the CRCthis calculation to the return value for the updated tempCRCthis calculation
+            tableIndex = myData(m) Xor CRCthis          'XOR the data word against the last iteration of the CRCthis value
+            CRCthis = CRC256Lookup(tableIndex)          'Set the CRCthis calculation to the return value for the updated tableIndex
         Next
         Return CRCthis
     End Function
@@ -1106,8 +1073,7 @@ Module modEVComm
         For i = 0 To length
             msgDataBlock(i) = crcDataBlock(i * 2)
         Next
-        StripCRCBytes = msgDataBlock
-        Return StripCRCBytes
+        Return msgDataBlock
     End Function
 
     ''' <summary>
@@ -1116,13 +1082,13 @@ Module modEVComm
     ''' </summary>
     Friend Sub DetectCRCMode(ByVal dataPipeName() As Byte)
         Dim exitCode As Integer
-        Dim CrcAddress As Byte
+        Dim regValue As Byte
         If Not IsDataChannelValid(dataPipeName) Then
             Exit Sub
         End If
-        exitCode = ReadI2CByte(dataPipeName, &H50S, CrcAddress, gTargetAddress)
+        exitCode = ReadI2CByte(dataPipeName, &H50S, regValue, gTargetAddress)
         If exitCode = 0 Then
-            If ((CrcAddress And &H80S) = &H80S) Then
+            If ((regValue And &H80S) = &H80S) Then
                 gCRCEnabled = True
                 MainForm.lblCRCMode.Text = "Connected 769X0 has CRC Mode Enabled"
             Else

@@ -274,7 +274,7 @@ Module modUtils
     End Sub
 
     Friend Function GetUserAppDir() As String
-        GetUserAppDir = System.Environment.GetFolderPath(CStr(System.Environment.SpecialFolder.MyDocuments))
+        GetUserAppDir = System.Environment.GetFolderPath(System.Environment.SpecialFolder.MyDocuments)
     End Function
 
     Public Function WriteRWConfigFile(ByVal filename As String) As Integer

@@ -151,7 +151,6 @@ Public Class sequenceUI
         ' panel's controls.
         Dim tSeq As New sequenceUI
         Dim bt As Button
-        Dim retVal As Integer
         Dim PreCheckRetval As Integer
         ' bt.Tag is set only by UpdateNamesfromProperties; until it runs, Tag is Nothing and
         ' ToString throws.
@@ -163,7 +162,7 @@ Public Class sequenceUI
         ' so a file with one bad line sends nothing on the bus.
         PreCheckRetval = tSeq.ParseSequenceFile(bt.Tag.ToString, False)
         If PreCheckRetval = 0 Then
-            retVal = tSeq.ParseSequenceFile(bt.Tag.ToString, True)
+            tSeq.ParseSequenceFile(bt.Tag.ToString, True)
         End If
         MainForm.ResumeScan()
     End Sub
@@ -287,10 +286,8 @@ Public Class sequenceUI
         Dim commentRegex As Regex = New Regex("\#", RegexOptions.IgnoreCase)                   ' Search for # sign anywhere in the line to designate comment.
         Dim tokenRegex As Regex = New Regex("=", RegexOptions.IgnoreCase)                       ' Search for assignment operator.
         Dim nameRegex As Regex = New Regex("name", RegexOptions.IgnoreCase)                     ' Search for name keyword.
-        Dim descRegex As Regex = New Regex("description", RegexOptions.IgnoreCase)              ' Search for description keyword.
         Dim blankLineRegex As Regex = New Regex("^\s*$", RegexOptions.IgnoreCase)   ' Search for a blank line.
         Dim crRegex As Regex = New Regex("\r\n", RegexOptions.IgnoreCase)  ' Search for a carriage return/line feed.
-        Dim readByteLineRegex As Regex = New Regex("\Areadbyte\s+[A-Fa-f0-9]\s+")
         Dim readByteTotalRegex As Regex = New Regex("\Areadbyte\s", RegexOptions.IgnoreCase)    ' Search for readbyte command.
         Dim rbRegex As Regex = New Regex("\Arb\s", RegexOptions.IgnoreCase)                          ' Search for shorthand readbyte command.
         Dim writeVal As Short
@@ -298,7 +295,6 @@ Public Class sequenceUI
         Dim writeByteTotalRegEx As Regex = New Regex("\AwriteByte\s", RegexOptions.IgnoreCase)        ' Search for writeByte command.
         Dim wbRegex As Regex = New Regex("\Awb\s", RegexOptions.IgnoreCase)        ' Search for short hand writeByte command.
         Dim delayTotalRegEx As Regex = New Regex("\ADelay\s", RegexOptions.IgnoreCase)          ' Search for delay command.
-        Dim multiSpaceRegEx As Regex = New Regex("\s+", RegexOptions.IgnoreCase)            ' Multi-spaces must be resolved.
 
         Dim lineCount As Integer = 0                                            ' Line count for error tracking purposes.
         Dim inputLine As String                                                 ' Line from file.
