@@ -247,8 +247,6 @@ ExitPoint:
     End Sub
 
     Private Sub AppStartup()
-        ' Code added to Init combo box for selecting xml definition file.
-
         Dim tempStatus As Integer
         Dim tmpVal As Byte
         Dim tstval As Integer
@@ -269,7 +267,7 @@ ExitPoint:
             MessageBox.Show("Exception checking user installation directory. Return messages is " & excep.Message, "User directory error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
-        ' Remove tabs from display here, now when debugging code.
+        ' Remove tabs from display here.
         Dim nsize As Size
         ' A 1 x 1 item size hides the tab headers; pages are switched by the buttons that call
         ' SelectTab.

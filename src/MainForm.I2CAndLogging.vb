@@ -99,7 +99,7 @@ Partial Public Class MainForm
 
     End Sub
 #End Region
-#Region "Write Read Name and Read"
+#Region "WriteBlock"
     Private Sub txtI2CWriteCmd_TextChanged(sender As Object, e As EventArgs) _
     Handles txtI2CWriteCmd.TextChanged
         If Not HexValidate(txtI2CWriteCmd.Text) Then
@@ -187,7 +187,7 @@ Partial Public Class MainForm
         End If
     End Sub
 #End Region
-#Region "Button ClearFaults, UpdDisplay, LoadConfig, SaveConfig"
+#Region "Button ClearFaults, UpdDisplay"
 
     Private Sub btnUpdDisplay_Click(sender As Object, e As EventArgs) Handles btnUpdDisplay.Click
         btnUpdDisplay.Enabled = False
@@ -227,7 +227,7 @@ Partial Public Class MainForm
         btnClearFaults.Enabled = True
     End Sub
 #End Region
-#Region "Exit Tab: TabControl1_SelectedIndexChanged"
+#Region "Exit, Scan Interval, Tab Change and Test Mode"
     ''' <summary>
     ''' End stops the program at once, without raising the form closing events.
     ''' </summary>
@@ -368,7 +368,7 @@ Partial Public Class MainForm
         btnRByte.Enabled = True
     End Sub
 #End Region
-#Region "View:  WriteLogFile, EnableDisableUI, SuspendScan, ResumeScan"
+#Region "WriteLogFile, EnableDisableUI, SuspendScan, ResumeScan"
 
     Friend Sub SuspendScan()
         If chkboxScan.Checked Then
@@ -552,7 +552,7 @@ Partial Public Class MainForm
         btnEEtoanalog.Visible = True
     End Sub
 #End Region
-#Region "CommLog"
+#Region "Sequence Button and EEPROM to Analog"
     Private Sub btnSequence_Click(sender As Object, e As EventArgs) Handles btnSequence.Click
         ' Selecting tab 2 also raises SelectedIndexChanged when the tab changes, and that handler
         ' sets the same check marks.

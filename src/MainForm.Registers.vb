@@ -1,10 +1,6 @@
 Partial Public Class MainForm
     Inherits System.Windows.Forms.Form
 
-#Region "Variables"
-
-#End Region
-
     '***********************************************************************************************************
     '*  DESCRIPTION:    This subroutine is used to create and display a register on the I2C control tab. It
     '*                  depends upon the rwRegisters array which holds the names, tool tips and

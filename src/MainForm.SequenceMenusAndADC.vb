@@ -98,7 +98,7 @@ Partial Public Class MainForm
         tabheight = tabSequence.Size.Height
         scriptname = ""
         seqdescription = ""
-        'Step 1:  Find out how many script files in the working directory.  Only show up to 8 in this tool.
+        'Find out how many script files in the working directory.  Only show up to 8 in this tool.
         seq0.GetUserSequenceFileNames(ScriptNames, numberFiles)
         ' With more than 8 files, no entries are built at all. With 0 files, the loop does not run
         ' and only the Sequence button is hidden.

@@ -246,7 +246,6 @@ Module modEVComm
         Dim devName(1024) As Byte
         Dim deviceNames(2048) As Byte
 
-        '---------------- Application Code ---------------
         exitcode = GetAllFreeBoards(maxDevices, numDevicesFound, deviceNames, 2048)
         If exitcode <> 0 Then 'An error occurred with GetAllFreeBoards function
             Return exitcode
@@ -492,7 +491,7 @@ Module modEVComm
 
                 Case "B"c ' battery voltage
                     'Need to take into account the number of cells and add in the cell offset
-                    For cell = 0 To 14
+                    For cell = 0 To gmaxCellCount - 1
                         ' Counts cells whose last stored raw reading is above 1304, over
                         ' roRegisters(0) to (14), so roRegisters needs at least 15 entries.
                         ' ReadAllRegisters stores the cell block before the following block, so a
@@ -618,14 +617,14 @@ Module modEVComm
             exitCode = ReadI2CBlock(GlobalConstants.commAdp.dataPipeName, GlobalConstants.eeRegisters(0).regAddress, regValues, 11, gTargetAddress)
             UpdateCommMessage(exitCode)
             If exitCode <> 0 Then
-                For regIndex = 0 To 10
+                For regIndex = 0 To eeRWregMax
                     GlobalConstants.eeRegisters(regIndex).regValueInvalid = True
                     GlobalConstants.eeRegisters(regIndex).textBoxObject.Text = ""
                     UpdateEEPromDisplayBits(regIndex)
                 Next
                 Return exitCode
             Else
-                For regIndex = 0 To 10
+                For regIndex = 0 To eeRWregMax
                     GlobalConstants.eeRegisters(regIndex).regValue = regValues(regIndex)
                     GlobalConstants.eeRegisters(regIndex).textBoxObject.Text = regValues(regIndex).ToString("X2")
                     UpdateEEPromDisplayBits(regIndex)
