@@ -521,7 +521,7 @@ ExitPoint:
 
                 bitLabel = New Windows.Forms.Label
                 Me.Controls.Add(bitLabel)
-                bitLabel.Font = New Drawing.Font("Microsoft San Serif", 8)
+                bitLabel.Font = New Drawing.Font("Microsoft Sans Serif", 8)
                 bitLabel.Text = bitTexts(ind)
                 AddHandler bitLabel.Click, AddressOf eebitClickHandler
                 bitLabel.Parent = bitfields

@@ -45,7 +45,7 @@ Partial Public Class MainForm
             WithBits.Parent = parentContainer
 
             'Put the register name and address in a label to the right of the bits
-            regLBL.Font = New System.Drawing.Font("Microsoft San Serif", 8.0!, System.Drawing.FontStyle.Regular)
+            regLBL.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular)
             regLBL.Top = top + 16
             regLBL.Left = width + left + 3
             regLBL.AutoSize = True
@@ -55,7 +55,7 @@ Partial Public Class MainForm
 
             registerTB = New TextBox
             Me.Controls.Add(registerTB)
-            registerTB.Font = New System.Drawing.Font("Microsoft San Serif", 8.0!, System.Drawing.FontStyle.Regular)
+            registerTB.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular)
             registerTB.Top = regLBL.Top
             ' Two hex characters is one byte.
             registerTB.MaxLength = 2
@@ -97,7 +97,7 @@ Partial Public Class MainForm
             For i = 0 To 7
                 bitLabel = New Label
                 Me.Controls.Add(bitLabel)
-                bitLabel.Font = New System.Drawing.Font("Microsoft San Serif", 8.0!, System.Drawing.FontStyle.Regular)
+                bitLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular)
                 bitLabel.Text = registerBits(i)
                 AddHandler bitLabel.Click, AddressOf bitEventHandler
                 bitLabel.Parent = WithBits
@@ -132,7 +132,7 @@ Partial Public Class MainForm
             'load the shared bit name for the register
             leftMostLabel = New Label
             Me.Controls.Add(leftMostLabel)
-            leftMostLabel.Font = New System.Drawing.Font("Microsoft San Serif", 8.0!, System.Drawing.FontStyle.Regular)
+            leftMostLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular)
             If rwRegisters(dataElement).dispBit7 Then
                 leftMostLabel.Text = "Bit7"
             Else

@@ -79,7 +79,7 @@ Public Class sequenceUI
         xOffset = BoxWidth - BoxWidth / 4
         ' CreateSet must run before UpdateNamesfromProperties, which uses these controls.
         seqGB = New GroupBox
-        seqGB.Font = New Drawing.Font("Microsoft San Serif", 8, FontStyle.Bold)
+        seqGB.Font = New Drawing.Font("Microsoft Sans Serif", 8, FontStyle.Bold)
         ' Position is relative to the sequence tab, which owns the panel.
         seqGB.Parent = MainForm.tabSequence
         ' left and top are read only here, so setting UILeft or UITop after creation does not move
@@ -97,7 +97,7 @@ Public Class sequenceUI
         linkFileName.Dock = DockStyle.Left
         linkFileName.Top = seqGB.Top + 10
         linkFileName.AutoSize = False
-        linkFileName.Font = New Drawing.Font("Microsoft San Serif", 8, FontStyle.Regular)
+        linkFileName.Font = New Drawing.Font("Microsoft Sans Serif", 8, FontStyle.Regular)
         linkFileName.Visible = True
         MainForm.ToolTip1.SetToolTip(Me.linkFileName, "View/Edit sequence file in notepad.")
         AddHandler Me.linkFileName.LinkClicked, AddressOf linkFileName_LinkClicked
@@ -105,7 +105,7 @@ Public Class sequenceUI
         lblseqDescription.Parent = seqGB
         lblseqDescription.Dock = DockStyle.Bottom
         lblseqDescription.Text = "Description"
-        lblseqDescription.Font = New Drawing.Font("Microsoft San Serif", 8, FontStyle.Regular)
+        lblseqDescription.Font = New Drawing.Font("Microsoft Sans Serif", 8, FontStyle.Regular)
         lblseqDescription.Visible = True
         MainForm.ToolTip1.SetToolTip(Me.lblseqDescription, "Description of sequence from file.")
         btnExeSeq = New Button
@@ -113,7 +113,7 @@ Public Class sequenceUI
         btnExeSeq.Text = "Execute"
         btnExeSeq.Visible = True
         btnExeSeq.Dock = DockStyle.Right
-        btnExeSeq.Font = New Drawing.Font("Microsoft San Serif", 8, FontStyle.Regular)
+        btnExeSeq.Font = New Drawing.Font("Microsoft Sans Serif", 8, FontStyle.Regular)
         btnExeSeq.BackColor = System.Drawing.SystemColors.Control
         AddHandler Me.btnExeSeq.Click, AddressOf btnExeSeq_Click
         MainForm.ToolTip1.SetToolTip(Me.btnExeSeq, "Execute this sequence.")
