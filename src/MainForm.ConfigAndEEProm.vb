@@ -251,7 +251,7 @@ ExitPoint:
         Dim tmpVal As Byte
         Dim tstval As Integer
 
-        Dim installdir As String = GetUserAppDir()
+        Dim errorMessage As String = ""
 
         ' Each startup step has its own Try, so a failure is reported and the remaining steps
         ' still run.
@@ -259,9 +259,9 @@ ExitPoint:
             ' Init function for data and communications functionality initalized here.
             ' First check the main directory in usedapplicationdata
             ' Check our installation directory and create it if it's not there.
-            tstval = CheckUserDir(installdir)
+            tstval = CheckUserDir(errorMessage)
             If tstval <> 0 Then
-                MsgBox("Error checking or creating user application directory.  Error was: " & installdir)
+                MsgBox("Error checking or creating user application directory.  Error was: " & errorMessage)
             End If
         Catch excep As Exception
             MessageBox.Show("Exception checking user installation directory. Return messages is " & excep.Message, "User directory error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -379,35 +379,35 @@ ExitPoint:
         ' Procedure assumes that data is stored in array eeRegisters
         Dim ind As Integer
         Dim retVal As Integer
-        Dim verticalSpacer As Integer
-        Dim horizontalSpacer As Integer
+        Dim rowHeight As Integer
+        Dim rowPitch As Integer
         Dim rowWidth As Integer
         Dim pageStartTop, pageStartLeft As Integer
         pageStartTop = 30
-        horizontalSpacer = 45
+        rowPitch = 45
         rowWidth = 650
         pageStartLeft = 10
-        verticalSpacer = 21
+        rowHeight = 21
         ' These later assignments replace the earlier ones: rows use top 10, step 35 and left 5,
         ' so row n starts at 10 + 35 × n, e.g. row 10 at 360.
         pageStartTop = 10
-        horizontalSpacer = 35
+        rowPitch = 35
         pageStartLeft = 5
         Try
 
             ' The rows cover eeRegisters indices 0 to 10; the loop below refreshes every entry up
             ' to UBound.
             EERegDisplay(gbEEPromRegs, pageStartTop, pageStartLeft, rowWidth, 0, 40)
-            EERegDisplay(gbEEPromRegs, pageStartTop + (horizontalSpacer), pageStartLeft, rowWidth, 1, verticalSpacer)
-            EERegDisplay(gbEEPromRegs, pageStartTop + (horizontalSpacer * 2), pageStartLeft, rowWidth, 2, 40)
-            EERegDisplay(gbEEPromRegs, pageStartTop + (horizontalSpacer * 3), pageStartLeft, rowWidth, 3, 40)
-            EERegDisplay(gbEEPromRegs, pageStartTop + (horizontalSpacer * 4), pageStartLeft, rowWidth, 4, 40)
-            EERegDisplay(gbEEPromRegs, pageStartTop + (horizontalSpacer * 5), pageStartLeft, rowWidth, 5, 40)
-            EERegDisplay(gbEEPromRegs, pageStartTop + (horizontalSpacer * 6), pageStartLeft, rowWidth, 6, 40)
-            EERegDisplay(gbEEPromRegs, pageStartTop + (horizontalSpacer * 7), pageStartLeft, rowWidth, 7, 40)
-            EERegDisplay(gbEEPromRegs, pageStartTop + (horizontalSpacer * 8), pageStartLeft, rowWidth, 8, 40)
-            EERegDisplay(gbEEPromRegs, pageStartTop + (horizontalSpacer * 9), pageStartLeft, rowWidth, 9, 40)
-            EERegDisplay(gbEEPromRegs, pageStartTop + (horizontalSpacer * 10), pageStartLeft, rowWidth, 10, 40)
+            EERegDisplay(gbEEPromRegs, pageStartTop + (rowPitch), pageStartLeft, rowWidth, 1, rowHeight)
+            EERegDisplay(gbEEPromRegs, pageStartTop + (rowPitch * 2), pageStartLeft, rowWidth, 2, 40)
+            EERegDisplay(gbEEPromRegs, pageStartTop + (rowPitch * 3), pageStartLeft, rowWidth, 3, 40)
+            EERegDisplay(gbEEPromRegs, pageStartTop + (rowPitch * 4), pageStartLeft, rowWidth, 4, 40)
+            EERegDisplay(gbEEPromRegs, pageStartTop + (rowPitch * 5), pageStartLeft, rowWidth, 5, 40)
+            EERegDisplay(gbEEPromRegs, pageStartTop + (rowPitch * 6), pageStartLeft, rowWidth, 6, 40)
+            EERegDisplay(gbEEPromRegs, pageStartTop + (rowPitch * 7), pageStartLeft, rowWidth, 7, 40)
+            EERegDisplay(gbEEPromRegs, pageStartTop + (rowPitch * 8), pageStartLeft, rowWidth, 8, 40)
+            EERegDisplay(gbEEPromRegs, pageStartTop + (rowPitch * 9), pageStartLeft, rowWidth, 9, 40)
+            EERegDisplay(gbEEPromRegs, pageStartTop + (rowPitch * 10), pageStartLeft, rowWidth, 10, 40)
             For ind = 0 To UBound(eeRegisters)
                 UpdateEEPromDisplayBits(ind)
             Next
@@ -435,11 +435,10 @@ ExitPoint:
         Dim bitTexts(7) As String
         Dim cellWidth As Integer
         Dim ind As Integer
-        Dim insertbitControl As Windows.Forms.TextBox
+        Dim registerTB As Windows.Forms.TextBox
 
         Dim bitLabel As Windows.Forms.Label
-        Dim regValueTT(7) As String
-        Dim registerNameTT(7) As String
+        Dim bitToolTips(7) As String
         Dim registerName As New Windows.Forms.Label
 
         Try
@@ -471,30 +470,30 @@ ExitPoint:
             ' indicate membership in parent container.
             registerName.Parent = parentContainer
 
-            insertbitControl = New Windows.Forms.TextBox
+            registerTB = New Windows.Forms.TextBox
             ' Adding to the form and then setting Parent moves the control into the group box,
             ' which becomes its final owner.
-            Me.Controls.Add(insertbitControl)
+            Me.Controls.Add(registerTB)
 
-            insertbitControl.Top = registerName.Top
+            registerTB.Top = registerName.Top
             ' MaxLength 2 matches the key handler, which acts once two characters are present.
-            insertbitControl.MaxLength = 2
-            insertbitControl.Left = registerName.Left + 110
-            insertbitControl.Width = 23
-            insertbitControl.BackColor = System.Drawing.Color.AliceBlue
+            registerTB.MaxLength = 2
+            registerTB.Left = registerName.Left + 110
+            registerTB.Width = 23
+            registerTB.BackColor = System.Drawing.Color.AliceBlue
 
-            insertbitControl.Text = eeRegisters(dataElement).regValue.ToString("X2")
+            registerTB.Text = eeRegisters(dataElement).regValue.ToString("X2")
 
-            insertbitControl.Parent = parentContainer
+            registerTB.Parent = parentContainer
             ' eeregisterValue_KeyUp turns this Tag back into the eeRegisters index.
-            insertbitControl.Tag = dataElement.ToString
+            registerTB.Tag = dataElement.ToString
 
             ' change key handler to reflect editing in ram for rw registers
-            AddHandler insertbitControl.KeyUp, AddressOf eeregisterValue_KeyUp
-            AddHandler insertbitControl.KeyDown, AddressOf eeregisterValue_KeyDown
+            AddHandler registerTB.KeyUp, AddressOf eeregisterValue_KeyUp
+            AddHandler registerTB.KeyDown, AddressOf eeregisterValue_KeyDown
 
-            ToolTip1.SetToolTip(insertbitControl, "Get/Set Value of register " & EEIndextoRegister(dataElement) & ". Enter two hexadecimal characters to change.")
-            eeRegisters(dataElement).textBoxObject = insertbitControl
+            ToolTip1.SetToolTip(registerTB, "Get/Set Value of register " & EEIndextoRegister(dataElement) & ". Enter two hexadecimal characters to change.")
+            eeRegisters(dataElement).textBoxObject = registerTB
 
             ' Update bit controls for register with the register bit descriptors.
             bitTexts(0) = eeRegisters(dataElement).bit0
@@ -507,14 +506,14 @@ ExitPoint:
             bitTexts(7) = eeRegisters(dataElement).bit7
 
             'Updates the bit tooltip array with descriptors from each register.
-            regValueTT(0) = eeRegisters(dataElement).bit0TT
-            regValueTT(1) = eeRegisters(dataElement).bit1TT
-            regValueTT(2) = eeRegisters(dataElement).bit2TT
-            regValueTT(3) = eeRegisters(dataElement).bit3TT
-            regValueTT(4) = eeRegisters(dataElement).bit4TT
-            regValueTT(5) = eeRegisters(dataElement).bit5TT
-            regValueTT(6) = eeRegisters(dataElement).bit6TT
-            regValueTT(7) = eeRegisters(dataElement).bit7TT
+            bitToolTips(0) = eeRegisters(dataElement).bit0TT
+            bitToolTips(1) = eeRegisters(dataElement).bit1TT
+            bitToolTips(2) = eeRegisters(dataElement).bit2TT
+            bitToolTips(3) = eeRegisters(dataElement).bit3TT
+            bitToolTips(4) = eeRegisters(dataElement).bit4TT
+            bitToolTips(5) = eeRegisters(dataElement).bit5TT
+            bitToolTips(6) = eeRegisters(dataElement).bit6TT
+            bitToolTips(7) = eeRegisters(dataElement).bit7TT
 
             For ind = 0 To 7
                 'the bit labels are being created here.
@@ -545,9 +544,8 @@ ExitPoint:
                 bitLabel.Tag = dataElement.ToString & "," & ind.ToString
                 'assign the labels to regsiterbit label array
                 eeRegisters(dataElement).lblControls(eeRegisters(dataElement).instancesOfregister * 8 + ind) = bitLabel
-                Dim bittext As Windows.Forms.Label = bitLabel
                 'Make tooltip for individual bit labels by register
-                ToolTip1.SetToolTip(bitLabel, regValueTT(ind))
+                ToolTip1.SetToolTip(bitLabel, bitToolTips(ind))
 
                 ' Hidden labels still keep their slot in lblControls, so slot numbers stay aligned
                 ' with bit numbers.

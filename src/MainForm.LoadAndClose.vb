@@ -41,7 +41,7 @@ Partial Public Class MainForm
         Dim labeltop As Integer
         Dim labelLeft As Integer
         Dim labelheight As Integer
-        Dim xpitch As Integer
+        Dim rowPitch As Integer
 
         'Set the unique Value for the Register Page map
         For index = 0 To UBound(roRegisters) - 1
@@ -60,7 +60,7 @@ Partial Public Class MainForm
 
         'Set the register positions on the form
         labeltop = 30
-        xpitch = 45
+        rowPitch = 45
         labelWidth = 500
         labelLeft = 60
         labelheight = 21
@@ -68,27 +68,27 @@ Partial Public Class MainForm
         ' These replace the values set just above, so row n sits at 15 + 35 * n, e.g. row 11 at 15
         ' + 385 = 400.
         labeltop = 15
-        xpitch = 35
+        rowPitch = 35
 
         labelLeft = 5
 
         ' Rows are placed in the order 0, 4, 5, 1, 2, 3, then 6 to 11; only the row passing 4 uses
         ' labelheight (21) instead of 40.
         Call RegDisplay(gbRWRegisters, labeltop, labelLeft, labelWidth, 0, 40)
-        Call RegDisplay(gbRWRegisters, labeltop + xpitch, labelLeft, labelWidth, 4, labelheight)
+        Call RegDisplay(gbRWRegisters, labeltop + rowPitch, labelLeft, labelWidth, 4, labelheight)
 
-        Call RegDisplay(gbRWRegisters, labeltop + (xpitch * 2), labelLeft, labelWidth, 5, 40)
-        Call RegDisplay(gbRWRegisters, labeltop + (xpitch * 3), labelLeft, labelWidth, 1, 40)
-        Call RegDisplay(gbRWRegisters, labeltop + (xpitch * 4), labelLeft, labelWidth, 2, 40)
-        Call RegDisplay(gbRWRegisters, labeltop + (xpitch * 5), labelLeft, labelWidth, 3, 40)
+        Call RegDisplay(gbRWRegisters, labeltop + (rowPitch * 2), labelLeft, labelWidth, 5, 40)
+        Call RegDisplay(gbRWRegisters, labeltop + (rowPitch * 3), labelLeft, labelWidth, 1, 40)
+        Call RegDisplay(gbRWRegisters, labeltop + (rowPitch * 4), labelLeft, labelWidth, 2, 40)
+        Call RegDisplay(gbRWRegisters, labeltop + (rowPitch * 5), labelLeft, labelWidth, 3, 40)
 
-        Call RegDisplay(gbRWRegisters, labeltop + (xpitch * 6), labelLeft, labelWidth, 6, 40)
-        Call RegDisplay(gbRWRegisters, labeltop + (xpitch * 7), labelLeft, labelWidth, 7, 40)
-        Call RegDisplay(gbRWRegisters, labeltop + (xpitch * 8), labelLeft, labelWidth, 8, 40)
-        Call RegDisplay(gbRWRegisters, labeltop + (xpitch * 9), labelLeft, labelWidth, 9, 40)
+        Call RegDisplay(gbRWRegisters, labeltop + (rowPitch * 6), labelLeft, labelWidth, 6, 40)
+        Call RegDisplay(gbRWRegisters, labeltop + (rowPitch * 7), labelLeft, labelWidth, 7, 40)
+        Call RegDisplay(gbRWRegisters, labeltop + (rowPitch * 8), labelLeft, labelWidth, 8, 40)
+        Call RegDisplay(gbRWRegisters, labeltop + (rowPitch * 9), labelLeft, labelWidth, 9, 40)
 
-        Call RegDisplay(gbRWRegisters, labeltop + (xpitch * 10), labelLeft, labelWidth, 10, 40)
-        Call RegDisplay(gbRWRegisters, labeltop + (xpitch * 11), labelLeft, labelWidth, 11, 40)
+        Call RegDisplay(gbRWRegisters, labeltop + (rowPitch * 10), labelLeft, labelWidth, 10, 40)
+        Call RegDisplay(gbRWRegisters, labeltop + (rowPitch * 11), labelLeft, labelWidth, 11, 40)
 
         ' The grid lines up with the top of gbRWRegisters and starts 30 pixels past its right
         ' edge, e.g. a Right of 520 puts it at 550.

@@ -513,7 +513,7 @@ Partial Public Class MainForm
     '
     '
     Friend Sub SetupDataGridSingleRow(ByVal gridTop As Integer, ByVal gridLeft As Integer)
-        Dim gridWidth As Integer, gridHeight As Integer, activeRegCount As Integer, i As Integer
+        Dim i As Integer
         Dim cells As DataGridViewCellCollection
         Dim dispcell As DataGridViewCell
         Dim rows As DataGridViewRowCollection
@@ -521,19 +521,7 @@ Partial Public Class MainForm
         Dim gridStyle As DataGridViewCellStyle
         Dim lastrow As Integer
 
-        activeRegCount = 0
-        row = New DataGridViewRow
-
         Try
-            'count only active registers
-            For i = 0 To UBound(roRegisters)
-                If roRegisters(i).displayActive Then activeRegCount += 1
-            Next
-
-            'Get it to fit nicely
-            gridWidth = (activeRegCount + 1) * 20 + 3
-            gridHeight = 213  'not used
-
             With DataGridView1
                 'size the master data grid
                 .Location = New System.Drawing.Point(gridLeft, gridTop)

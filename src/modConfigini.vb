@@ -259,7 +259,7 @@ Module modConfigini
     'This function parses each line of the sequence file.  Currently .bqseq
     'files have 3 types of descriptors : name, deviceaddress and description.
     Sub CheckSequenceLine(ByVal seqLine As String, ByRef seqFilestructure As seqFile)
-        Dim nameList As String
+        Dim seqName As String
         'Regular expression that matches the line read in.
         Dim regExpName As New Regex("^\s*name\s*\=", RegexOptions.IgnoreCase)
 
@@ -267,8 +267,8 @@ Module modConfigini
         ' first and second "=", so "name = UV trip" gives "UV trip".
         If regExpName.IsMatch(seqLine) Then
             Dim tArray() As String = Split(seqLine, "=")
-            nameList = Trim(tArray(1))
-            seqFilestructure.seqName = nameList
+            seqName = Trim(tArray(1))
+            seqFilestructure.seqName = seqName
         End If
 
     End Sub
