@@ -575,7 +575,7 @@ ExitPoint:
             'increament the current instance counter for the register
             eeRegisters(dataElement).instancesOfregister += 1
         Catch excep As Exception
-            MsgBox("Exception " & excep.Message.ToString)
+            MsgBox("Exception " & excep.Message)
         End Try
 
     End Sub

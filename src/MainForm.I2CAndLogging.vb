@@ -514,7 +514,7 @@ Partial Public Class MainForm
         Catch ex As Exception
             writingLogFile = False
             MessageBox.Show("Numerical error encountered building line for logfile. Error message is " _
-                  & ex.Message.ToString & " Logging is disabled.")
+                  & ex.Message & " Logging is disabled.")
             frmLogging.loggingActive = False
             Exit Sub
         End Try
@@ -527,7 +527,7 @@ Partial Public Class MainForm
         Catch ex As Exception
             writingLogFile = False
             MessageBox.Show("Unable to open log file named " & frmLogging.logFileName _
-                    & " Error message is " & ex.Message.ToString & " Logging is halted!", _
+                    & " Error message is " & ex.Message & " Logging is halted!", _
                     "Write Log File")
             frmLogging.loggingActive = False
         End Try

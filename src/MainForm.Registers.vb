@@ -154,7 +154,7 @@ Partial Public Class MainForm
             rwRegisters(dataElement).instancesOfregister += 1
 
         Catch ex As Exception
-            MsgBox("Exception during creation of RWRegister display. Error message returned :" + ex.Message.ToString)
+            MsgBox("Exception during creation of RWRegister display. Error message returned :" + ex.Message)
         End Try
     End Sub
 
@@ -181,7 +181,7 @@ Partial Public Class MainForm
 
         parameterString = bitLabel.Tag
         If parameterString = "" Then
-            MsgBox("Tag property of object " + bitLabel.Text.ToString + " is NULL ")
+            MsgBox("Tag property of object " + bitLabel.Text + " is NULL ")
             Exit Sub
         End If
 
@@ -210,7 +210,7 @@ Partial Public Class MainForm
 
         parameterString = bitLabel.Tag
         If parameterString = "" Then
-            MsgBox("Tag property of object " + bitLabel.Text.ToString + " is NULL ")
+            MsgBox("Tag property of object " + bitLabel.Text + " is NULL ")
             Exit Sub
         End If
 
@@ -573,7 +573,7 @@ Partial Public Class MainForm
                 Next
             End With
         Catch ex As Exception
-            MsgBox("Exception setting up DataviewGrid. Exception message is: " + ex.Message.ToString)
+            MsgBox("Exception setting up DataviewGrid. Exception message is: " + ex.Message)
         End Try
     End Sub
 

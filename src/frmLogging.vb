@@ -113,7 +113,7 @@ Public Class frmLogging
 
             'Write a header line(s) with timestamp and comment
             logFile.WriteLine("bq76940 Log File")
-            appVersion = Application.ProductVersion.ToString()
+            appVersion = Application.ProductVersion
             logFile.WriteLine("Applicaton Version {0}", appVersion)
             logFile.WriteLine("File Created: {0}", DateTime.Now.ToString)
             logFile.WriteLine() ' blank line
@@ -128,7 +128,7 @@ Public Class frmLogging
             logFile.WriteLine("ADC Correction Read from device.")
             ' Gain is scaled by one million and offset by one thousand to match the units in the
             ' text. For example, a gain of 0.000382 is written as 382.
-            logFile.WriteLine("ADC Gain Correction {0} uV/LSB", gVoltageGain * CDbl(1000 * 1000))
+            logFile.WriteLine("ADC Gain Correction {0} uV/LSB", gVoltageGain * 1000000)
             logFile.WriteLine("ADC Offset Correction {0} mV", gvoltageOffset * 1000)
             logFile.WriteLine("")
 

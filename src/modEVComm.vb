@@ -175,7 +175,7 @@ Module modEVComm
                 outArray(i) = Asc(inputString.Substring(i, 1))
             Next i
         Catch ex As Exception
-            MsgBox("Conversion from string to byte array returned error : " & ex.Message.ToString)
+            MsgBox("Conversion from string to byte array returned error : " & ex.Message)
             Return 1
         End Try
         ' After the loop i equals the string length, so the zero goes right after the string and

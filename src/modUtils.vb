@@ -286,7 +286,7 @@ Module modUtils
             configfile = New StreamWriter(filename)
             configfile.WriteLine("bq76940 Read/Write registers device configuration file.")
             configfile.WriteLine("For device bq769X0 written by bq76940 Evaluation Software")
-            sAppVer = System.Windows.Forms.Application.ProductVersion.ToString
+            sAppVer = System.Windows.Forms.Application.ProductVersion
             configfile.WriteLine("Applicaton Version {0}", sAppVer)
             configfile.WriteLine("File Creation Date {0}", Date.Now.ToString)
             configfile.WriteLine("")
@@ -323,7 +323,7 @@ Module modUtils
             configfile = New StreamWriter(filename)
             configfile.WriteLine("bq76940 EEProm registers device configuration file.")
             configfile.WriteLine("For device bq769X0 written by bq76940 Evaluation Software")
-            sAppVer = System.Windows.Forms.Application.ProductVersion.ToString
+            sAppVer = System.Windows.Forms.Application.ProductVersion
             configfile.WriteLine("Applicaton Version {0}", sAppVer)
             configfile.WriteLine("File Creation Date {0}", Date.Now.ToString)
             configfile.WriteLine("")
